@@ -296,7 +296,7 @@ Public Class ProductInfo
     End Function
 
     Public Function CheckLicense() As Boolean
-
+        Return LicenseKey = GetLicenseKey(UserName)
     End Function
 
 End Class

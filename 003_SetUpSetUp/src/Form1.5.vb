@@ -28,8 +28,8 @@ Partial Public Class Form1
         ' put in front of every install-list row.
         pi.InstallationSource = "[User Install Folder]"
         'Get startup date & user info from corresponding locations in the registry
-        Dim reg As RegistryKey
-        Dim regLocal As RegistryKey = Registry.LocalMachine
+        Dim reg As Microsoft.Win32.RegistryKey
+        Dim regLocal As Microsoft.Win32.RegistryKey = Registry.LocalMachine
         Dim iRegDate As String
         ' The key is opened writable. When it is missing, it is created and DateInstalled is
         ' stamped with the current time. As a result, only the first run records the date, and

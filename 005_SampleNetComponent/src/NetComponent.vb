@@ -45,7 +45,7 @@ Public Class NetComponent
     End Sub
     Private __url As String
     Public Function GetURL() As String
-        Return __url
+        Return _url
     End Function
     Public Sub SetReferer(ByVal ref As String)
         _referer = ref

@@ -1,0 +1,3 @@
+Public Class Form4
+
+End Class
