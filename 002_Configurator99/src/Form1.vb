@@ -144,7 +144,7 @@ Public Class Form1
        ' and stays "\".
        fileTargetFolder = Path.GetDirectoryName(InstallFile.InstallFilePath.Replace("[User Install Folder]", ""))
        If fileTargetFolder.Length > 1 Then
-           fileTargetFolder &= "\"
+           fileTargetFolder &= Path.DirectorySeparatorChar
        Else
         fileTargetFolder = "\"
        End If

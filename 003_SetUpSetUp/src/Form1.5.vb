@@ -265,8 +265,8 @@ Partial Public Class Form1
         Dim tstDirect As String = Application.StartupPath
         Dim sPath As String
         ' sPath is two levels above the startup folder. From C:\Sol\Proj\bin, the manifest becomes
-        ' C:\Sol\Setup.manifest and the program C:\Sol\Setup\Bin\Setup.exe, run with working
-        ' directory C:\Sol\Setup\bin\.
+        ' C:\Sol\Setup.manifest and the program C:\Sol\Setup\bin\Setup.exe, run with working
+        ' directory C:\Sol\Setup\bin.
         sPath = Directory.GetParent(Directory.GetParent(tstDirect).ToString).ToString
         ' Build test path only. Real XML file will go to [InstallPath]/Setup/Bin/setup.manifest
         fsProductInfoOutput = New FileStream(sPath & Path.DirectorySeparatorChar & "Setup.manifest", FileMode.Create)
@@ -280,8 +280,8 @@ Partial Public Class Form1
         Dim p As New System.Diagnostics.Process
         ' Test run; need to point to Setup directory of SetUpDirector solution. 
         ' Built version will point to [InstallPath]/Setup/Bin/setup.exe
-        p.StartInfo.FileName = sPath & "\Setup\Bin\Setup.exe"
-        p.StartInfo.WorkingDirectory = sPath & "\Setup\bin\"
+        p.StartInfo.FileName = sPath & "\Setup\bin\Setup.exe"
+        p.StartInfo.WorkingDirectory = Path.GetDirectoryName(p.StartInfo.FileName)
         p.Start()
         ' WaitForExit runs on the UI thread, so the form does not respond until the previewed
         ' setup window closes.
@@ -540,7 +540,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' The End statement stops the process at once, without raising the form's closing events.
     ''' </summary>
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click, mnuFileExit.Click
         End
     End Sub
 

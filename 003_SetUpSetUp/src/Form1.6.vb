@@ -366,7 +366,7 @@ Partial Public Class Form1
     ''' then the file copy. Any failure shows a message and returns, and files already copied stay
     ''' in the staging folder.
     ''' </summary>
-    Private Sub FinishOff()
+    Private Sub FinishOff() Handles mnuFileGenerateManifest.Click
         If tbGenCompany.Text = "" Or tbGenProduct.Text = "" Or tbGenSetupLocation.Text = "" Then
             MsgBox("Some of the required fields are left blank. Please complete 'Configure Setup' tab.", MsgBoxStyle.Critical)
             Exit Sub
@@ -478,7 +478,7 @@ Partial Public Class Form1
             ListSetupFiles("Uninstaller\Uninstall.exe", True)
             ListSetupFiles("Uninstaller\SetUpManifest.dll")
             ListSetupFiles("Uninstaller\Interop.IWshRuntimeLibrary.dll")
-            ListSetupFiles("Uninstaller\Setup.Manifest")
+            ListSetupFiles("Uninstaller\Setup.manifest")
         End If
 
         'Move files into deployment package

@@ -64,7 +64,7 @@ Public Class Form1
 
         ' A manifest next to the executable is used first; otherwise it is read from
         ' SolutionFolder, two levels up.
-        If IO.File.Exists(ProjectFolder + System.IO.Path.DirectorySeparatorChar + "Setup.Manifest") Then
+        If IO.File.Exists(ProjectFolder + System.IO.Path.DirectorySeparatorChar + "Setup.manifest") Then
             ManifestFolder = ProjectFolder
         Else
             ManifestFolder = SolutionFolder
@@ -89,7 +89,7 @@ Public Class Form1
 
         If sm.BackGroundImage <> "" Then
             Try
-                Me.BackgroundImage = System.Drawing.Image.FromFile(sm.BackGroundImage.Replace("[User Install Folder]", sm.InstallationSource))
+                Me.BackgroundImage = System.Drawing.Image.FromFile(Path.GetFullPath(sm.BackGroundImage.Replace("[User Install Folder]", sm.InstallationSource)))
                 ' The first character of the background image's file name picks the text and link
                 ' colour, so the manifest chooses a colour by naming the image. For example,
                 ' "5Sky.jpg" gives "5" and LightSkyBlue, and any non-digit falls to black. An
@@ -158,14 +158,14 @@ Public Class Form1
             If sm.LogoImage <> "" Then
                 ' With no logo in the manifest, the designer's built-in image stays in the box,
                 ' and LaunchInstaller later saves whatever image the box holds.
-                Me.PictureBox1.Image = System.Drawing.Image.FromFile(sm.LogoImage.Replace("[User Install Folder]", sm.InstallationSource))
+                Me.PictureBox1.Image = System.Drawing.Image.FromFile(Path.GetFullPath(sm.LogoImage.Replace("[User Install Folder]", sm.InstallationSource)))
             End If
         Catch ex As Exception
             MsgBox(sm.LogoImage & " not found")
         End Try
         Try
             If sm.SetupImage <> "" Then
-                Me.PictureBox2.Image = System.Drawing.Image.FromFile(sm.SetupImage.Replace("[User Install Folder]", sm.InstallationSource))
+                Me.PictureBox2.Image = System.Drawing.Image.FromFile(Path.GetFullPath(sm.SetupImage.Replace("[User Install Folder]", sm.InstallationSource)))
             End If
         Catch ex As Exception
             MsgBox(sm.SetupImage & " not found")
@@ -332,9 +332,9 @@ Public Class Form1
             Dim LogoImage As String = System.IO.Path.GetFileName(sm.LogoImage)
             Dim SetupImage As String = System.IO.Path.GetFileName(sm.SetupImage)
             If sm.IncludeUninstall Then
-                Me.PictureBox1.Image.Save(sm.InstallationDestination & "\Uninstaller\" & LogoImage)
-                Me.PictureBox2.Image.Save(sm.InstallationDestination & "\Uninstaller\" & SetupImage)
-                Me.BackgroundImage.Save(sm.InstallationDestination & "\Uninstaller\" & BackgroundImage)
+                Me.PictureBox1.Image.Save(Path.GetFullPath(sm.InstallationDestination & "\Uninstaller\" & LogoImage))
+                Me.PictureBox2.Image.Save(Path.GetFullPath(sm.InstallationDestination & "\Uninstaller\" & SetupImage))
+                Me.BackgroundImage.Save(Path.GetFullPath(sm.InstallationDestination & "\Uninstaller\" & BackgroundImage))
             End If
         End If
         ' add finished panel
@@ -449,9 +449,9 @@ Public Class Form1
                         ' Files\Co\Prod starts App.exe with that folder as its working directory.
                         Dim app As String = sm.MainApplication.Replace("[User Install Folder]", sm.InstallationDestination)
 
-                        ' Only the bare file name is passed. Under the default shell execution,
-                        ' the working directory set next is where that name is looked up.
-                        pMainApplication.StartInfo.FileName = Path.GetFileName(app)
+                        ' The whole path is passed, so the program is found wherever this one
+                        ' runs, and it runs in its own folder.
+                        pMainApplication.StartInfo.FileName = app
                         pMainApplication.StartInfo.WorkingDirectory = Path.GetDirectoryName(app)
                         Try
                             pMainApplication.Start()

@@ -13,6 +13,7 @@ Public Class Answerer
     Public ReadOnly Messages As New List(Of String)
     Private ReadOnly steps As Queue(Of String)
     Private WithEvents timer As New Timer With {.Interval = 100}
+    Private busy As Boolean
 
     Public Sub New(ByVal ParamArray steps() As String)
         Me.steps = New Queue(Of String)(steps)
@@ -60,24 +61,31 @@ Public Class Answerer
                 CType(Path(box, "owner.fileNameComboBox"), ComboBox).Text = steps.Dequeue()
                 CType(Path(box, "owner.openSaveButton"), Button).PerformClick()
             End If
-        ElseIf nextStep.StartsWith("@") AndAlso top IsNot Nothing Then
+        ElseIf nextStep.StartsWith("@") AndAlso top IsNot Nothing AndAlso Not busy Then
+            ' Done from the message queue, not inside this tick, so that a box it opens is answered.
             steps.Dequeue()
-            Dim name As String = nextStep.Substring(1).Split("="c)(0)
-            If name.StartsWith("?") Then
-                Console.WriteLine(name.Substring(1) & "=" & CStr(Path(top, name.Substring(1))))
-            ElseIf nextStep.Contains("=") Then
-                Dim value As String = nextStep.Substring(name.Length + 2)
-                If value = "True" OrElse value = "False" Then
-                    CallByName(Path(top, name), "Checked", CallType.Let, CBool(value))
-                Else
-                    CallByName(Path(top, name), "Text", CallType.Let, value)
-                End If
-            ElseIf Member(top, name.Split("."c)(0)) IsNot Nothing Then
-                CallByName(Path(top, name), "PerformClick", CallType.Method)
-            Else
-                top.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).Invoke(top, New Object() {Nothing, Nothing})
-            End If
+            busy = True
+            top.BeginInvoke(New Action(Sub() DoStep(top, nextStep.Substring(1))))
         End If
+    End Sub
+
+    Private Sub DoStep(ByVal top As Form, ByVal stepText As String)
+        Dim name As String = stepText.Split("="c)(0)
+        If name.StartsWith("?") Then
+            Console.WriteLine(name.Substring(1) & "=" & CStr(Path(top, name.Substring(1))))
+        ElseIf stepText.Contains("=") Then
+            Dim value As String = stepText.Substring(name.Length + 1)
+            If value = "True" OrElse value = "False" Then
+                CallByName(Path(top, name), "Checked", CallType.Let, CBool(value))
+            Else
+                CallByName(Path(top, name), "Text", CallType.Let, value)
+            End If
+        ElseIf Member(top, name.Split("."c)(0)) IsNot Nothing Then
+            CallByName(Path(top, name), "PerformClick", CallType.Method)
+        Else
+            top.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).Invoke(top, New Object() {Nothing, Nothing})
+        End If
+        busy = False
     End Sub
 
     ''' <summary>
