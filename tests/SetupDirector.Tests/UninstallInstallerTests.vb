@@ -1,0 +1,57 @@
+''' <summary>
+''' Uninstall.exe, run from an installed Uninstaller folder, and Installer.exe as
+''' Install_[Product].exe beside a package.
+''' </summary>
+Public Class UninstallInstallerTests
+
+    <Fact>
+    Public Sub U1_UninstallRemovesWhatConfigurator99Installed()
+        Dim destination As String = Nothing
+        Dim package As String = InstallerEngineTests.NewInstall(destination)
+        Drive(Path.Combine(package, "SetupDirector"), "Configurator99.exe", {"OK", "OK"})
+        Dim uninstaller As String = Path.Combine(destination, "Uninstaller")
+        For Each f As String In {"Uninstall/bin/Uninstall.exe", "Uninstall/bin/SetUpManifest.dll", "Uninstall/bin/Interop.IWshRuntimeLibrary.dll"}
+            File.Copy(Path.Combine(Sol, f), Path.Combine(uninstaller, Path.GetFileName(f)))
+        Next
+        Dim installed As String() = {Path.Combine(destination, "app.exe"), Path.Combine(destination, "bin", "lib.dll"), Path.Combine(destination, "bin", "svc.exe"),
+            Path.Combine(Home, "Desktop", "app.lnk"), Path.Combine(Home, ".config", "Programs", "Co", "Prod", "app.lnk")}
+        ' Mono keeps a registry key as this process first read it: the values are read once, at the end.
+        Dim key As String = "Software\SetupDirectorTests\Prod"
+
+        Dim output As String = Drive(uninstaller, "Uninstall.exe", {"No"})
+        Assert.Contains("Message: Remove Prod from " & destination & "?", output)
+        Assert.All(installed, Sub(f) Assert.True(File.Exists(f), f))
+
+        output = Drive(uninstaller, "Uninstall.exe", {"Yes", "OK"})
+        Assert.Contains("Message: Prod has been removed.", output)
+        Assert.All(installed, Sub(f) Assert.False(File.Exists(f), f))
+        Assert.False(Directory.Exists(Path.Combine(Home, ".config", "Programs", "Co", "Prod")))
+        Assert.Empty(Registry.LocalMachine.OpenSubKey(key).GetValueNames())
+        Registry.LocalMachine.DeleteSubKeyTree(key, False)
+
+        output = Drive(uninstaller, "Uninstall.exe", {"OK"})
+        Assert.Contains("Message: " & uninstaller & Path.DirectorySeparatorChar & "Setup.manifest not found.", output)
+    End Sub
+
+    <Fact>
+    Public Sub I1_InstallerStartsThePackagesSetup()
+        Dim folder As String = NewFolder()
+        File.Copy(Path.Combine(Sol, "Configurator99", "bin", "Installer.exe"), Path.Combine(folder, "Install_Prod.exe"))
+        Dim output As String = Drive(folder, "Install_Prod.exe", {"OK"})
+        Assert.Contains("Message: There is no SetupDirector" & Path.DirectorySeparatorChar & "Setup.exe beside " & folder & ".", output)
+
+        ' A stand-in Setup.exe that only writes WindowsApplication1.txt beside itself when started.
+        Dim setupDirector As String = Path.Combine(folder, "Staging", "SetupDirector")
+        Directory.CreateDirectory(setupDirector)
+        File.Copy(Path.Combine(TestBin, "WindowsApplication1.exe"), Path.Combine(setupDirector, "Setup.exe"))
+        output = Drive(folder, "Install_Prod.exe", {})
+        Assert.DoesNotContain("Message:", output)
+        Dim started As String = Path.Combine(setupDirector, "WindowsApplication1.txt")
+        For i As Integer = 1 To 100
+            If File.Exists(started) Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.True(File.Exists(started))
+    End Sub
+
+End Class
