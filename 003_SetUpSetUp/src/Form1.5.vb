@@ -280,7 +280,7 @@ Partial Public Class Form1
         Dim p As New System.Diagnostics.Process
         ' Test run; need to point to Setup directory of SetUpDirector solution. 
         ' Built version will point to [InstallPath]/Setup/Bin/setup.exe
-        p.StartInfo.FileName = sPath & "\Setup\bin\Setup.exe"
+        p.StartInfo.FileName = Path.GetFullPath(sPath & "\Setup\bin\Setup.exe")
         p.StartInfo.WorkingDirectory = Path.GetDirectoryName(p.StartInfo.FileName)
         p.Start()
         ' WaitForExit runs on the UI thread, so the form does not respond until the previewed

@@ -3,9 +3,9 @@
 ''' the text of the button to click ("OK", "Yes", "No", "Cancel"; with no step left, its first
 ''' button), a file or folder dialog by the path to pick. A timer on the UI thread does it, inside
 ''' the box's own message loop. A step "@name", "@name=value" or "@?name" is done on the top form
-''' that is not a box: it clicks a control (a dotted path of fields) or calls a handler by name,
-''' sets a control's Checked (True/False) or Text, or prints "name=value" (a dotted path of fields
-''' and properties).
+''' that is not a box: it clicks a control (a dotted path of fields) or calls a method by name
+''' (arguments Nothing), sets a control's Checked (True/False) or Text, or prints "name=value" (a
+''' dotted path of fields and properties).
 ''' </summary>
 Public Class Answerer
     Implements IDisposable
@@ -70,6 +70,7 @@ Public Class Answerer
     End Sub
 
     Private Sub DoStep(ByVal top As Form, ByVal stepText As String)
+        busy = False
         Dim name As String = stepText.Split("="c)(0)
         If name.StartsWith("?") Then
             Console.WriteLine(name.Substring(1) & "=" & CStr(Path(top, name.Substring(1))))
@@ -83,9 +84,9 @@ Public Class Answerer
         ElseIf Member(top, name.Split("."c)(0)) IsNot Nothing Then
             CallByName(Path(top, name), "PerformClick", CallType.Method)
         Else
-            top.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).Invoke(top, New Object() {Nothing, Nothing})
+            Dim handler As MethodInfo = top.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic)
+            handler.Invoke(top, New Object(handler.GetParameters().Length - 1) {})
         End If
-        busy = False
     End Sub
 
     ''' <summary>
