@@ -66,10 +66,7 @@ Public Class LibraryTests
         component.setURL(url)
         Environment.CurrentDirectory = TestBin
         component.LaunchWindowsApplication1()
-        For i As Integer = 1 To 100
-            If File.Exists(reply) Then Exit For
-            Threading.Thread.Sleep(100)
-        Next
+        Assert.True(WaitForFile(reply))
         Assert.Equal(url, File.ReadAllText(reply))
     End Sub
 

@@ -84,6 +84,15 @@ Public Module Programs
         End Using
     End Function
 
+    ''' <summary>Waits up to 10 s for a file that a started program writes.</summary>
+    Public Function WaitForFile(ByVal path As String) As Boolean
+        For i As Integer = 1 To 100
+            If File.Exists(path) Then Return True
+            Threading.Thread.Sleep(100)
+        Next
+        Return False
+    End Function
+
     Public Function NewFile(ByVal path As String, ByVal Optional text As String = "content") As String
         Directory.CreateDirectory(IO.Path.GetDirectoryName(path))
         File.WriteAllText(path, text)

@@ -100,11 +100,7 @@ Public Class SetupWizardTests
         Next
         ' OK with "Launch the Application" checked starts the installed main application.
         Dim launched As String = Path.Combine(destination, "WindowsApplication1.txt")
-        For i As Integer = 1 To 100
-            If File.Exists(launched) Then Exit For
-            Threading.Thread.Sleep(100)
-        Next
-        Assert.True(File.Exists(launched))
+        Assert.True(WaitForFile(launched))
     End Sub
 
     <Fact>

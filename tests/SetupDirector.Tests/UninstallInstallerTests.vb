@@ -47,11 +47,7 @@ Public Class UninstallInstallerTests
         output = Drive(folder, "Install_Prod.exe", {})
         Assert.DoesNotContain("Message:", output)
         Dim started As String = Path.Combine(setupDirector, "WindowsApplication1.txt")
-        For i As Integer = 1 To 100
-            If File.Exists(started) Then Exit For
-            Threading.Thread.Sleep(100)
-        Next
-        Assert.True(File.Exists(started))
+        Assert.True(WaitForFile(started))
     End Sub
 
 End Class
