@@ -14,6 +14,7 @@ Public Class Answerer
     Private ReadOnly steps As Queue(Of String)
     Private WithEvents timer As New Timer With {.Interval = 100}
     Private busy As Boolean
+    Private ReadOnly answered As New HashSet(Of Form)
 
     Public Sub New(ByVal ParamArray steps() As String)
         Me.steps = New Queue(Of String)(steps)
@@ -42,11 +43,15 @@ Public Class Answerer
 
     Private Sub timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles timer.Tick
         Dim forms As Form() = Application.OpenForms.Cast(Of Form)().ToArray()
-        Dim boxes As Form() = forms.Where(Function(f) f.GetType().Name = "MessageBoxForm" OrElse f.GetType().Name = "DialogForm").ToArray()
-        Dim top As Form = forms.Except(boxes).LastOrDefault()
+        Dim isBox As Func(Of Form, Boolean) = Function(f) f.GetType().Name = "MessageBoxForm" OrElse f.GetType().Name = "DialogForm"
+        Dim top As Form = forms.Where(Function(f) Not isBox(f)).LastOrDefault()
+        ' A box that has its answer may still be open for a moment: it is not answered twice.
+        Dim boxes As Form() = forms.Where(Function(f) isBox(f) AndAlso Not answered.Contains(f)).ToArray()
         Dim nextStep As String = If(steps.Count > 0, steps.Peek(), "")
         If boxes.Length > 0 AndAlso Not nextStep.StartsWith("@") Then
             Dim box As Form = boxes.Last()
+            answered.Add(box)
+            AddHandler box.VisibleChanged, Sub(o, args) If Not box.Visible Then answered.Remove(box)
             If box.GetType().Name = "MessageBoxForm" Then
                 Dim text As String = CStr(Member(box, "msgbox_text"))
                 Messages.Add(text)
