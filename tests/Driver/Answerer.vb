@@ -15,6 +15,7 @@ Public Class Answerer
     Private WithEvents timer As New Timer With {.Interval = 100}
     Private busy As Boolean
     Private ReadOnly answered As New HashSet(Of Form)
+    Private seen As New HashSet(Of Form)
 
     Public Sub New(ByVal ParamArray steps() As String)
         Me.steps = New Queue(Of String)(steps)
@@ -45,8 +46,11 @@ Public Class Answerer
         Dim forms As Form() = Application.OpenForms.Cast(Of Form)().ToArray()
         Dim isBox As Func(Of Form, Boolean) = Function(f) f.GetType().Name = "MessageBoxForm" OrElse f.GetType().Name = "DialogForm"
         Dim top As Form = forms.Where(Function(f) Not isBox(f)).LastOrDefault()
-        ' A box that has its answer may still be open for a moment: it is not answered twice.
-        Dim boxes As Form() = forms.Where(Function(f) isBox(f) AndAlso Not answered.Contains(f)).ToArray()
+        ' A box is answered once it has been shown for a tick (a dialog sets itself up as it shows),
+        ' and only once, though it may stay open for a moment after its answer.
+        Dim showing As Form() = forms.Where(Function(f) isBox(f) AndAlso f.Visible AndAlso Not answered.Contains(f)).ToArray()
+        Dim boxes As Form() = showing.Where(Function(f) seen.Contains(f)).ToArray()
+        seen = New HashSet(Of Form)(showing)
         Dim nextStep As String = If(steps.Count > 0, steps.Peek(), "")
         If boxes.Length > 0 AndAlso Not nextStep.StartsWith("@") Then
             Dim box As Form = boxes.Last()
@@ -92,17 +96,6 @@ Public Class Answerer
             Dim handler As MethodInfo = top.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic)
             handler.Invoke(top, New Object(handler.GetParameters().Length - 1) {})
         End If
-    End Sub
-
-    ''' <summary>
-    ''' Lets the program run until every step is done (or the time is up).
-    ''' </summary>
-    Public Sub RunSteps(Optional ByVal seconds As Integer = 20)
-        Dim until As Date = Date.Now.AddSeconds(seconds)
-        While steps.Count > 0 AndAlso Date.Now < until
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

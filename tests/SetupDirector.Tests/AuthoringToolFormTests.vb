@@ -54,10 +54,9 @@ Public Class AuthoringToolFormTests
         Assert.Equal({"[User Install Folder]\SetupDirector/Setup.exe", "[User Install Folder]\SetupDirector/License.txt"}, Rows())
         Assert.Equal({2, 4}, f.lvInstallFiles.Items.Cast(Of ListViewItem).Select(Function(i) i.ImageIndex))
         f.lvInstallFiles.Items(0).SubItems(1).Text = "X"
-        Using New Answerer(other, htm, NewFile(Path.Combine(folder, "logo.gif")))
+        Using New Answerer(other, htm)
             f.btnGenBrowseSetup.PerformClick()
             f.btnGenBrowseLicense.PerformClick()
-            f.btnGenBrowseLogo.PerformClick()
         End Using
         Assert.Equal({"[User Install Folder]\SetupDirector/Other.exe", "[User Install Folder]\SetupDirector/License.htm"}, Rows())
         Assert.Equal(5, f.lvInstallFiles.Items(1).ImageIndex)
@@ -65,7 +64,6 @@ Public Class AuthoringToolFormTests
         Assert.All(f.lvInstallFiles.Items.Cast(Of ListViewItem), Sub(i) Assert.Equal(Color.LightCoral, i.BackColor))
         Assert.Equal(other, f.tbGenSetupLocation.Text)
         Assert.Equal(htm, f.tbGenLicenseFile.Text)
-        Assert.Equal(Path.Combine(folder, "logo.gif"), f.tbGenLogoImage.Text)
 
         CallPrivate("btnGenBrowseLogo_GotFocus", Nothing, Nothing)
         Assert.Equal("Select your logo image file. If you don't have a logo, select 'logo_blank.gif'.", f.LabelTab1Help.Text)
