@@ -41,9 +41,9 @@ Partial Public Class Form1
         End If
         iRegDate = reg.GetValue("DateInstalled")
         ' The defaults "not registered" and "0" apply when the values are absent, such as on a
-        ' freshly created key.
+        ' freshly created key; a stored number that is not an Int32 counts as 0.
         Me.pi.UserName = reg.GetValue("UserName", "not registered")
-        Me.pi.LicenseKey = reg.GetValue("LicenseNumber", "0")
+        Integer.TryParse(reg.GetValue("LicenseNumber", "0"), Me.pi.LicenseKey)
         ' The buy-licence menu is disabled only when the stored key equals the key that
         ' pi.GetLicenseKey computes from the stored user name.
         If pi.LicenseKey = pi.GetLicenseKey(pi.UserName) Then mnuBuyLicense.Enabled = False

@@ -60,7 +60,7 @@ Public Class Register
         RegisterProduct(tbRegUserName.Text, tbRegLicenseNumber.Text)
         ShowRegistration(tbRegUserName.Text, tbRegLicenseNumber.Text)
         MsgBox("Thank you for registering the product. License key is being validated.")
-        Hide()
+        Close()
     End Sub
 
     Private Sub RegisterProduct(ByVal uName As String, ByVal licNum As String)
@@ -107,7 +107,7 @@ Public Class Register
     End Sub
 
     Private Sub btnRegClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRegClose.Click
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub llAcquireLicense_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llAcquireLicense.LinkClicked

@@ -256,22 +256,29 @@ Public Class AuthoringToolFormTests
     End Sub
 
     <Fact>
-    Public Sub A9_RegistrationSavesAWrongNumberAsInvalid()
+    Public Sub A9_RegistrationSavesAWrongNumberAsInvalidAndGivesBackTheMainWindow()
         ' The key is named as the code names it, so that Mono hands this test the same key object.
         Dim key As Microsoft.Win32.RegistryKey = Registry.LocalMachine.CreateSubKey("Software\torveVan\SetupDirector\")
         key.DeleteValue("UserName", False)
         key.DeleteValue("LicenseNumber", False)
         Dim output As New StringWriter
         Console.SetOut(output)
-        Using a As New Answerer("@?labRegMessageNotYet.Visible", "@tbRegUserName=Tester", "@tbRegLicenseNumber=12345", "@btnRegRegister", "OK")
+        Using a As New Answerer("@?labRegMessageNotYet.Visible", "@tbRegUserName=Tester", "@tbRegLicenseNumber=AB-77", "@btnRegRegister", "OK")
             f.mnuRegEnterLicense.PerformClick()
         End Using
+        Assert.True(f.Enabled)
         Assert.Equal("Tester", key.GetValue("UserName"))
-        Assert.Equal("12345", key.GetValue("LicenseNumber"))
+        Assert.Equal("AB-77", key.GetValue("LicenseNumber"))
         ' Acquire License opens the browser on the vendor address; it is closed before the dialog.
         Using a As New Answerer("@?labRegMessageInvalid.Visible", "@?llAcquireLicense.Visible", "@llAcquireLicense_LinkClicked", "@?AxWebBrowser1.Text",
                                 "@Close", "@btnRegClose")
             f.mnuRegViewLicense.PerformClick()
+        End Using
+        Assert.True(f.Enabled)
+        ' The next start reads the stored number with letters as no licence.
+        Using g As New SetUpSetUp.Form1
+            g.Show()
+            Assert.True(g.mnuBuyLicense.Enabled)
         End Using
         Console.SetOut(New StreamWriter(Console.OpenStandardOutput()) With {.AutoFlush = True})
         Assert.Contains("labRegMessageNotYet.Visible=True", output.ToString())
