@@ -162,11 +162,11 @@ Public Class Form1
        End If
 
      ' Shortcuts and batch commands all point at the installed copy in the destination, not at
-     ' the source file.
-     If InstallFile.Desktop Then 'Add Shortcuts to the Desktop
+     ' the source file; a shortcut is made only where the user chose its kind in Setup.
+     If InstallFile.Desktop AndAlso pi.UserSelectDesktopShortcut Then 'Add Shortcuts to the Desktop
       AddToDesktop(fileSourceFolder & Path.GetFileName(InstallFile.InstallFilePath))
      End If
-     If InstallFile.StartMenu Then 'Add Shortcuts to the Start Menu/[Company]/[App Name]
+     If InstallFile.StartMenu AndAlso pi.UserSelectStartMenu Then 'Add Shortcuts to the Start Menu/[Company]/[App Name]
       AddToStartMenu(fileSourceFolder & Path.GetFileName(InstallFile.InstallFilePath))
      End If
        If InstallFile.RegisterAsComPlus Then ' Register Files needing COM+ registration

@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Uninstall.exe: installed as [User Install Folder]\Uninstaller\Uninstall.exe beside its own copy
 ''' of Setup.manifest, it removes what Configurator99 installed from that manifest: the files, the
-''' Desktop and Start-menu shortcuts and the registry values.
+''' Desktop and Start-menu shortcuts, SetupLog.log, BatchSetup.bat and the registry values.
 ''' </summary>
 Module Uninstall
 
@@ -35,6 +35,9 @@ Module Uninstall
             If InstallFile.Desktop Then DeleteFile(shell.SpecialFolders.Item("Desktop") & "\" & shortcutName)
             If InstallFile.StartMenu Then DeleteFile(CompanyFolder & "\" & shortcutName)
         Next
+        ' Configurator99 also writes its log and its batch job into the destination.
+        DeleteFile(pi.InstallationDestination & "\SetupLog.log")
+        DeleteFile(pi.InstallationDestination & "\BatchSetup.bat")
         If Directory.Exists(CompanyFolder) AndAlso Directory.GetFileSystemEntries(CompanyFolder).Length = 0 Then
             Directory.Delete(CompanyFolder)
         End If

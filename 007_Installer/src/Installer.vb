@@ -5,15 +5,24 @@
 Module Installer
 
     Sub Main()
-        ' The staging folder is the folder beside this program that holds SetupDirector\Setup.exe.
+        ' This program's own file name, Install_[Product].exe, names the product of its package.
+        Dim ownName As String = Path.GetFileNameWithoutExtension(Reflection.Assembly.GetExecutingAssembly().Location)
+        ' The staging folder is the folder beside this program that holds SetupDirector\Setup.exe
+        ' and a Setup.manifest of that product; SetUpManifest.dll is not beside this program.
         For Each folder As String In Directory.GetDirectories(Application.StartupPath)
             Dim setupFolder As String = Path.Combine(folder, "SetupDirector")
-            If File.Exists(Path.Combine(setupFolder, "Setup.exe")) Then
-                Dim setup As New Process
-                setup.StartInfo.FileName = Path.Combine(setupFolder, "Setup.exe")
-                setup.StartInfo.WorkingDirectory = setupFolder
-                setup.Start()
-                Return
+            Dim manifest As String = Path.Combine(setupFolder, "Setup.manifest")
+            If File.Exists(Path.Combine(setupFolder, "Setup.exe")) AndAlso File.Exists(manifest) Then
+                Dim doc As New Xml.XmlDocument
+                doc.Load(manifest)
+                Dim product As Xml.XmlNode = doc.SelectSingleNode("/ProductInfo/Product")
+                If product IsNot Nothing AndAlso "Install_" & product.InnerText = ownName Then
+                    Dim setup As New Process
+                    setup.StartInfo.FileName = Path.Combine(setupFolder, "Setup.exe")
+                    setup.StartInfo.WorkingDirectory = setupFolder
+                    setup.Start()
+                    Return
+                End If
             End If
         Next
         MsgBox("There is no SetupDirector" & Path.DirectorySeparatorChar & "Setup.exe beside " & Application.StartupPath & ".")

@@ -24,13 +24,22 @@ Public Class AuthoringToolTests
     <Fact>
     Public Sub A3_PreviewWritesATestRunManifestAndStartsSetup()
         File.Delete(Path.Combine(Sol, "Setup.manifest"))
-        ' The preview waits for Setup.exe; the test closes it once it is seen running.
+        ' The preview waits for Setup.exe; the test ends this checkout's Setup.exe, by its process
+        ' id, once it is seen running.
+        Dim setupExe As String = Path.Combine(Sol, "Setup", "bin", "Setup.exe")
         Dim seen As Boolean = False
         Dim closer As New Threading.Thread(Sub()
                                                For i As Integer = 1 To 300
-                                                   Dim pgrep As Process = Process.Start(New ProcessStartInfo("pkill", "-f Setup.bin.Setup.exe") With {.UseShellExecute = False})
-                                                   pgrep.WaitForExit()
-                                                   If pgrep.ExitCode = 0 Then seen = True : Return
+                                                   For Each proc As String In Directory.GetDirectories("/proc")
+                                                       Try
+                                                           If File.ReadAllText(Path.Combine(proc, "cmdline")).Split(ChrW(0)).Contains(setupExe) Then
+                                                               Process.GetProcessById(CInt(Path.GetFileName(proc))).Kill()
+                                                               seen = True
+                                                               Return
+                                                           End If
+                                                       Catch ex As IOException
+                                                       End Try
+                                                   Next
                                                    Threading.Thread.Sleep(200)
                                                Next
                                            End Sub)
@@ -86,7 +95,9 @@ Public Class AuthoringToolTests
         Dim output As String = Drive(Bin, "SetUpSetUp.exe", {"@LinkLabel1_LinkClicked", "@?AxWebBrowser1.Text", "@Close", "@MenuItem4", "@?AxWebBrowser1.Text",
             "@Close", "@MenuItem5", "@?labVersion.Text", "@btnOK", "@Button2"})
         Assert.Equal(2, output.Split({"AxWebBrowser1.Text=" & readMe}, StringSplitOptions.None).Length - 1)
-        Assert.Contains("labVersion.Text=Version ", output)
+        Dim version As String = FileVersionInfo.GetVersionInfo(Path.Combine(Bin, "SetUpSetUp.exe")).ProductVersion
+        Assert.DoesNotContain("+", version)
+        Assert.Contains("labVersion.Text=Version " & version & Environment.NewLine, output)
         Assert.Contains("Ended", output)
     End Sub
 

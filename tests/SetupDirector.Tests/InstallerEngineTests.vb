@@ -10,11 +10,12 @@ Public Class InstallerEngineTests
     Private Const Unlicensed As String = "Message: This copy of SetupDirector is NOT LICENSED for distribution."
 
     ''' <summary>
-    ''' A package of app.exe (Desktop and Start menu), bin/lib.dll (COM+), bin\svc.exe (Windows
+    ''' A package of app.exe (Desktop and Start menu, both chosen in Setup), bin/lib.dll (COM+), bin\svc.exe (Windows
     ''' service), an uninstaller row and a SetupDirector row, and a string and a dword value.
     ''' </summary>
     Public Shared Function NewInstall(ByRef destination As String) As String
-        Dim pi As New ProductInfo With {.Company = "Co", .Product = "Prod", .PauseBatch = True, .IncludeUninstall = True}
+        Dim pi As New ProductInfo With {.Company = "Co", .Product = "Prod", .PauseBatch = True, .IncludeUninstall = True,
+            .UserSelectDesktopShortcut = True, .UserSelectStartMenu = True}
         For Each row As InstallFile In {New InstallFile With {.InstallFilePath = "[User Install Folder]/app.exe", .Desktop = True, .StartMenu = True},
                 New InstallFile With {.InstallFilePath = "[User Install Folder]/bin/lib.dll", .RegisterAsComPlus = True},
                 New InstallFile With {.InstallFilePath = "[User Install Folder]/bin\svc.exe", .InstallAsWindowsService = True},
@@ -54,8 +55,8 @@ Public Class InstallerEngineTests
         Assert.Contains("copied to ==>", File.ReadAllText(Path.Combine(destination, "SetupLog.log")))
 
         Dim target As String = destination & "\app.exe"
-        Assert.Contains("TargetPath=" & target, File.ReadAllLines(Path.Combine(Home, "Desktop", "app.lnk")))
-        Assert.Contains("TargetPath=" & target, File.ReadAllLines(Path.Combine(Home, ".config", "Programs", "Co", "Prod", "app.lnk")))
+        Dim shortcuts As String() = {Path.Combine(Home, "Desktop", "app.lnk"), Path.Combine(Home, ".config", "Programs", "Co", "Prod", "app.lnk")}
+        Assert.All(shortcuts, Sub(f) Assert.Contains("TargetPath=" & target, File.ReadAllLines(f)))
         Dim batch As String() = File.ReadAllLines(Path.Combine(destination, "BatchSetup.bat"))
         Assert.Equal(3, batch.Length)
         Assert.EndsWith("\regasm """ & destination & "/bin/lib.dll"" /codebase", batch(0))
@@ -64,6 +65,16 @@ Public Class InstallerEngineTests
         Dim values As Microsoft.Win32.RegistryKey = Registry.LocalMachine.OpenSubKey(Key)
         Assert.Equal(destination & "\app.exe", values.GetValue("Path"))
         Assert.Equal(42, values.GetValue("Count"))
+
+        ' With both choices unticked in Setup, no shortcut is made.
+        Array.ForEach(shortcuts, AddressOf File.Delete)
+        Dim manifest As String = Path.Combine(package, "SetupDirector", "Setup.manifest")
+        Dim pi As ProductInfo = ReadManifest(manifest)
+        pi.UserSelectDesktopShortcut = False
+        pi.UserSelectStartMenu = False
+        WriteManifest(pi, manifest)
+        Assert.Contains("Ended", Drive(Path.Combine(package, "SetupDirector"), "Configurator99.exe", {"OK", "OK"}))
+        Assert.All(shortcuts, Sub(f) Assert.False(File.Exists(f), f))
         Registry.LocalMachine.DeleteSubKeyTree(Key, False)
     End Sub
 

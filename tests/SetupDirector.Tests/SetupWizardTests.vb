@@ -74,13 +74,15 @@ Public Class SetupWizardTests
     Public Sub W3_ConfigurationWritesTheManifestsRunsTheInstallerAndLaunchesTheApplication()
         Dim pi As ProductInfo = Branded()
         pi.MainApplication = "[User Install Folder]/WindowsApplication1.exe"
-        pi.AddInstallFile(New InstallFile With {.InstallFilePath = pi.MainApplication})
+        pi.AddInstallFile(New InstallFile With {.InstallFilePath = pi.MainApplication, .Desktop = True, .StartMenu = True})
         pi.AddInstallFile(New InstallFile With {.InstallFilePath = "[User Install Folder]/Uninstaller\Uninstall.exe"})
         Dim package As String = NewPackage(pi)
         AddImages(package)
         File.Copy(Path.Combine(TestBin, "WindowsApplication1.exe"), Path.Combine(package, "WindowsApplication1.exe"))
         NewFile(Path.Combine(package, "Uninstaller", "Uninstall.exe"))
         Dim destination As String = Path.Combine(Directory.GetParent(package).FullName, "Installed")
+        Dim desktopShortcut As String = Path.Combine(Home, "Desktop", "WindowsApplication1.lnk")
+        File.Delete(desktopShortcut)
 
         Dim output As String = Drive(Path.Combine(package, "SetupDirector"), "Setup.exe", {"@llNext_LinkClicked", "@page3.tbInstallFolder=" & destination,
             "@page3.cbDeskTop=True", "@llNext_LinkClicked", "@?lblSetupMessage.Text", "@?cbLaunchApplication.Visible", "@btnLaunchApplication"}, {"Configurator99"})
@@ -95,6 +97,9 @@ Public Class SetupWizardTests
             Assert.False(written.UserSelectStartMenu)
         Next
         Assert.True(File.Exists(Path.Combine(destination, "SetupLog.log")))
+        ' Only the Desktop was chosen: the marked main application gets no Start-menu shortcut.
+        Assert.True(File.Exists(desktopShortcut))
+        Assert.False(File.Exists(Path.Combine(Home, ".config", "Programs", "Co", "Prod", "WindowsApplication1.lnk")))
         For Each image As String In {"5Sky.png", "logo.png", "setup.png"}
             Assert.True(File.Exists(Path.Combine(destination, "Uninstaller", image)), image)
         Next

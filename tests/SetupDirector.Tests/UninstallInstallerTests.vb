@@ -14,7 +14,8 @@ Public Class UninstallInstallerTests
             File.Copy(Path.Combine(Sol, f), Path.Combine(uninstaller, Path.GetFileName(f)))
         Next
         Dim installed As String() = {Path.Combine(destination, "app.exe"), Path.Combine(destination, "bin", "lib.dll"), Path.Combine(destination, "bin", "svc.exe"),
-            Path.Combine(Home, "Desktop", "app.lnk"), Path.Combine(Home, ".config", "Programs", "Co", "Prod", "app.lnk")}
+            Path.Combine(Home, "Desktop", "app.lnk"), Path.Combine(Home, ".config", "Programs", "Co", "Prod", "app.lnk"),
+            Path.Combine(destination, "SetupLog.log"), Path.Combine(destination, "BatchSetup.bat")}
         ' Mono keeps a registry key as this process first read it: the values are read once, at the end.
         Dim key As String = "Software\SetupDirectorTests\Prod"
 
@@ -34,20 +35,27 @@ Public Class UninstallInstallerTests
     End Sub
 
     <Fact>
-    Public Sub I1_InstallerStartsThePackagesSetup()
+    Public Sub I1_InstallerStartsItsOwnPackagesSetup()
         Dim folder As String = NewFolder()
         File.Copy(Path.Combine(Sol, "Configurator99", "bin", "Installer.exe"), Path.Combine(folder, "Install_Prod.exe"))
         Dim output As String = Drive(folder, "Install_Prod.exe", {"OK"})
         Assert.Contains("Message: There is no SetupDirector" & Path.DirectorySeparatorChar & "Setup.exe beside " & folder & ".", output)
 
-        ' A stand-in Setup.exe that only writes WindowsApplication1.txt beside itself when started.
-        Dim setupDirector As String = Path.Combine(folder, "Staging", "SetupDirector")
-        Directory.CreateDirectory(setupDirector)
-        File.Copy(Path.Combine(TestBin, "WindowsApplication1.exe"), Path.Combine(setupDirector, "Setup.exe"))
-        output = Drive(folder, "Install_Prod.exe", {})
-        Assert.DoesNotContain("Message:", output)
-        Dim started As String = Path.Combine(setupDirector, "WindowsApplication1.txt")
-        Assert.True(WaitForFile(started))
+        ' Two packages side by side, each with a stand-in Setup.exe that only writes
+        ' WindowsApplication1.txt beside itself when started: each Install_[Product].exe starts the
+        ' one whose manifest names its product.
+        File.Copy(Path.Combine(folder, "Install_Prod.exe"), Path.Combine(folder, "Install_Other.exe"))
+        For Each product As String In {"Prod", "Other"}
+            Dim setupDirector As String = Path.Combine(folder, product & "Staging", "SetupDirector")
+            Directory.CreateDirectory(setupDirector)
+            File.Copy(Path.Combine(TestBin, "WindowsApplication1.exe"), Path.Combine(setupDirector, "Setup.exe"))
+            WriteManifest(New SetUpManifest.ProductInfo With {.Product = product}, Path.Combine(setupDirector, "Setup.manifest"))
+        Next
+        For Each product As String In {"Other", "Prod"}
+            output = Drive(folder, "Install_" & product & ".exe", {})
+            Assert.DoesNotContain("Message:", output)
+            Assert.True(WaitForFile(Path.Combine(folder, product & "Staging", "SetupDirector", "WindowsApplication1.txt")), product)
+        Next
     End Sub
 
 End Class
