@@ -10,8 +10,9 @@ Public Class InstallerEngineTests
     Private Const Unlicensed As String = "Message: This copy of SetupDirector is NOT LICENSED for distribution."
 
     ''' <summary>
-    ''' A package of app.exe (Desktop and Start menu, both chosen in Setup), bin/lib.dll (COM+), bin\svc.exe (Windows
-    ''' service), an uninstaller row and a SetupDirector row, and a string and a dword value.
+    ''' A package of app.exe (Desktop and Start menu, both chosen in Setup), bin/lib.dll (COM+),
+    ''' bin\svc.exe (Windows service), an uninstaller row and a SetupDirector row, and a string and a
+    ''' dword value.
     ''' </summary>
     Public Shared Function NewInstall(ByRef destination As String) As String
         Dim pi As New ProductInfo With {.Company = "Co", .Product = "Prod", .PauseBatch = True, .IncludeUninstall = True,

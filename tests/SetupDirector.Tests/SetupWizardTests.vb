@@ -82,7 +82,10 @@ Public Class SetupWizardTests
         NewFile(Path.Combine(package, "Uninstaller", "Uninstall.exe"))
         Dim destination As String = Path.Combine(Directory.GetParent(package).FullName, "Installed")
         Dim desktopShortcut As String = Path.Combine(Home, "Desktop", "WindowsApplication1.lnk")
-        File.Delete(desktopShortcut)
+        Dim startMenuShortcut As String = Path.Combine(Home, ".config", "Programs", "Co", "Prod", "WindowsApplication1.lnk")
+        For Each shortcut As String In {desktopShortcut, startMenuShortcut}
+            If File.Exists(shortcut) Then File.Delete(shortcut)
+        Next
 
         Dim output As String = Drive(Path.Combine(package, "SetupDirector"), "Setup.exe", {"@llNext_LinkClicked", "@page3.tbInstallFolder=" & destination,
             "@page3.cbDeskTop=True", "@llNext_LinkClicked", "@?lblSetupMessage.Text", "@?cbLaunchApplication.Visible", "@btnLaunchApplication"}, {"Configurator99"})
@@ -99,7 +102,7 @@ Public Class SetupWizardTests
         Assert.True(File.Exists(Path.Combine(destination, "SetupLog.log")))
         ' Only the Desktop was chosen: the marked main application gets no Start-menu shortcut.
         Assert.True(File.Exists(desktopShortcut))
-        Assert.False(File.Exists(Path.Combine(Home, ".config", "Programs", "Co", "Prod", "WindowsApplication1.lnk")))
+        Assert.False(File.Exists(startMenuShortcut))
         For Each image As String In {"5Sky.png", "logo.png", "setup.png"}
             Assert.True(File.Exists(Path.Combine(destination, "Uninstaller", image)), image)
         Next
