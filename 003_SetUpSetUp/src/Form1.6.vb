@@ -562,12 +562,12 @@ Partial Public Class Form1
         pi.Edition = tbGenEdition.Text
         ' Branding and licence paths are rewritten to their install-time location as "[User
         ' Install Folder]\SetupDirector\" plus the bare file name. For example, "D:\art\bg.jpg"
-        ' becomes "[User Install Folder]\SetupDirector\bg.jpg".
-        pi.BackGroundImage = "[User Install Folder]\SetupDirector" & path.DirectorySeparatorChar & path.GetFileName(tbGenBgmFile.Text)
-        pi.LogoImage = "[User Install Folder]\SetupDirector" & path.DirectorySeparatorChar & path.GetFileName(tbGenLogoImage.Text)
-        pi.SetupImage = "[User Install Folder]\SetupDirector" & path.DirectorySeparatorChar & path.GetFileName(tbGenSetupImage.Text)
+        ' becomes "[User Install Folder]\SetupDirector\bg.jpg". An empty box leaves its field empty.
+        pi.BackGroundImage = If(tbGenBgmFile.Text = "", "", "[User Install Folder]\SetupDirector" & path.DirectorySeparatorChar & path.GetFileName(tbGenBgmFile.Text))
+        pi.LogoImage = If(tbGenLogoImage.Text = "", "", "[User Install Folder]\SetupDirector" & path.DirectorySeparatorChar & path.GetFileName(tbGenLogoImage.Text))
+        pi.SetupImage = If(tbGenSetupImage.Text = "", "", "[User Install Folder]\SetupDirector" & path.DirectorySeparatorChar & path.GetFileName(tbGenSetupImage.Text))
         pi.SetupMessage = tbGenSetupMessage.Text
-        pi.LicenseAgreement = "[User Install Folder]\SetupDirector" & path.DirectorySeparatorChar & path.GetFileName(tbGenLicenseFile.Text)
+        pi.LicenseAgreement = If(tbGenLicenseFile.Text = "", "", "[User Install Folder]\SetupDirector" & path.DirectorySeparatorChar & path.GetFileName(tbGenLicenseFile.Text))
         If cbFilPause.Checked = True Then
             pi.PauseBatch = True
         Else

@@ -327,14 +327,14 @@ Public Class Form1
             pinfo.Start()
             pinfo.WaitForExit()
             ' Only the file names of the manifest's image paths are kept, and the displayed images
-            ' are saved under those names in the installed Uninstaller folder.
+            ' are saved under those names in the installed Uninstaller folder; an empty name saves none.
             Dim BackgroundImage As String = System.IO.Path.GetFileName(sm.BackGroundImage)
             Dim LogoImage As String = System.IO.Path.GetFileName(sm.LogoImage)
             Dim SetupImage As String = System.IO.Path.GetFileName(sm.SetupImage)
             If sm.IncludeUninstall Then
-                Me.PictureBox1.Image.Save(Path.GetFullPath(sm.InstallationDestination & "\Uninstaller\" & LogoImage))
-                Me.PictureBox2.Image.Save(Path.GetFullPath(sm.InstallationDestination & "\Uninstaller\" & SetupImage))
-                Me.BackgroundImage.Save(Path.GetFullPath(sm.InstallationDestination & "\Uninstaller\" & BackgroundImage))
+                If LogoImage <> "" Then Me.PictureBox1.Image.Save(Path.GetFullPath(sm.InstallationDestination & "\Uninstaller\" & LogoImage))
+                If SetupImage <> "" Then Me.PictureBox2.Image.Save(Path.GetFullPath(sm.InstallationDestination & "\Uninstaller\" & SetupImage))
+                If BackgroundImage <> "" Then Me.BackgroundImage.Save(Path.GetFullPath(sm.InstallationDestination & "\Uninstaller\" & BackgroundImage))
             End If
         End If
         ' add finished panel

@@ -1,7 +1,8 @@
 ''' <summary>
 ''' Uninstall.exe: installed as [User Install Folder]\Uninstaller\Uninstall.exe beside its own copy
 ''' of Setup.manifest, it removes what Configurator99 installed from that manifest: the files, the
-''' Desktop and Start-menu shortcuts, SetupLog.log, BatchSetup.bat and the registry values.
+''' Desktop and Start-menu shortcuts, SetupLog.log, BatchSetup.bat, the images Setup.exe saved and
+''' the registry values.
 ''' </summary>
 Module Uninstall
 
@@ -38,6 +39,10 @@ Module Uninstall
         ' Configurator99 also writes its log and its batch job into the destination.
         DeleteFile(pi.InstallationDestination & "\SetupLog.log")
         DeleteFile(pi.InstallationDestination & "\BatchSetup.bat")
+        ' Setup.exe saves its three images into the Uninstaller folder under the manifest's file names.
+        For Each image As String In New String() {pi.BackGroundImage, pi.LogoImage, pi.SetupImage}
+            DeleteFile(pi.InstallationDestination & "\Uninstaller\" & Path.GetFileName(image))
+        Next
         If Directory.Exists(CompanyFolder) AndAlso Directory.GetFileSystemEntries(CompanyFolder).Length = 0 Then
             Directory.Delete(CompanyFolder)
         End If

@@ -80,6 +80,8 @@ Public Class AuthoringToolTests
         Assert.False(pi.TestRun)
         Assert.Equal("Co", pi.Company)
         Assert.Equal("[User Install Folder]\SetupDirector" & Path.DirectorySeparatorChar & "License.txt", pi.LicenseAgreement)
+        ' No image was picked: the image fields stay empty.
+        Assert.Equal({"", "", ""}, {pi.BackGroundImage, pi.LogoImage, pi.SetupImage})
         Dim rows As String() = pi.InstallFiles.Skip(1).Select(Function(r) r.InstallFilePath).ToArray()
         Dim sep As Char = Path.DirectorySeparatorChar
         Assert.Equal({"[User Install Folder]\SetupDirector" & sep & "License.txt", "[User Install Folder]" & sep & "app.exe",
@@ -87,6 +89,12 @@ Public Class AuthoringToolTests
             "[User Install Folder]" & sep & "Uninstaller\SetUpManifest.dll", "[User Install Folder]" & sep & "Uninstaller\Interop.IWshRuntimeLibrary.dll",
             "[User Install Folder]" & sep & "Uninstaller\Setup.manifest"}, rows)
         Assert.True(pi.InstallFiles(4).StartMenu)
+
+        ' With no licence picked either, the licence field stays empty too.
+        Dim bare As String = Path.Combine(NewFolder(), "Staging")
+        NewFile(Path.Combine(bare, "app.exe"))
+        Drive(Bin, "SetUpSetUp.exe", {"@tbGenCompany=Co", "@tbGenProduct=Bare", "@Button1", "@btnFilCreateStagingFolder", bare, "@Button1", "Yes", "@Button1", "OK"})
+        Assert.Equal("", ReadManifest(Path.Combine(bare, "SetupDirector", "Setup.manifest")).LicenseAgreement)
     End Sub
 
     <Fact>

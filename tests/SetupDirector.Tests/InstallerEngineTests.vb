@@ -12,11 +12,12 @@ Public Class InstallerEngineTests
     ''' <summary>
     ''' A package of app.exe (Desktop and Start menu, both chosen in Setup), bin/lib.dll (COM+),
     ''' bin\svc.exe (Windows service), an uninstaller row and a SetupDirector row, and a string and a
-    ''' dword value.
+    ''' dword value; the three images that Setup.exe saves for the uninstaller.
     ''' </summary>
     Public Shared Function NewInstall(ByRef destination As String) As String
         Dim pi As New ProductInfo With {.Company = "Co", .Product = "Prod", .PauseBatch = True, .IncludeUninstall = True,
-            .UserSelectDesktopShortcut = True, .UserSelectStartMenu = True}
+            .UserSelectDesktopShortcut = True, .UserSelectStartMenu = True, .BackGroundImage = "[User Install Folder]\SetupDirector/5Sky.png",
+            .LogoImage = "[User Install Folder]\SetupDirector/logo.png", .SetupImage = "[User Install Folder]\SetupDirector/setup.png"}
         For Each row As InstallFile In {New InstallFile With {.InstallFilePath = "[User Install Folder]/app.exe", .Desktop = True, .StartMenu = True},
                 New InstallFile With {.InstallFilePath = "[User Install Folder]/bin/lib.dll", .RegisterAsComPlus = True},
                 New InstallFile With {.InstallFilePath = "[User Install Folder]/bin\svc.exe", .InstallAsWindowsService = True},

@@ -65,9 +65,15 @@ Public Class SetupWizardTests
         WriteManifest(New ProductInfo With {.UserName = "x", .LicenseAgreement = Token & "License.htm"}, manifest)
         NewFile(Path.Combine(setupDirector, "License.htm"), "<p>HTML licence</p>")
         Assert.Contains("page2.AxWebBrowser1.Text=<p>HTML licence</p>", Drive(setupDirector, "Setup.exe", {"@llNext_LinkClicked", "@?page2.AxWebBrowser1.Text", "@llExit_LinkClicked"}))
-        WriteManifest(New ProductInfo With {.UserName = "x"}, manifest)
-        output = Drive(setupDirector, "Setup.exe", {"@llNext_LinkClicked", "@?page2.PanelLicense.Visible", "@?page3.PanelConfiguration.Visible", "@llExit_LinkClicked"})
+        ' Empty art and licence fields, as SetUpSetUp writes them when nothing was picked: no image is
+        ' looked for, and none is saved into the Uninstaller folder after the install.
+        Directory.CreateDirectory(Path.Combine(package, "Uninstaller"))
+        WriteManifest(New ProductInfo With {.UserName = "x", .IncludeUninstall = True, .BackGroundImage = "", .LogoImage = "", .SetupImage = "", .LicenseAgreement = ""}, manifest)
+        output = Drive(setupDirector, "Setup.exe", {"@llNext_LinkClicked", "@?page2.PanelLicense.Visible", "@?page3.PanelConfiguration.Visible",
+            "@page3.tbInstallFolder=" & Path.Combine(package, "Installed"), "@llNext_LinkClicked", "@?lblSetupMessage.Text", "@llExit_LinkClicked"}, {"Configurator99"})
+        Assert.DoesNotContain("Message:", output)
         Assert.Contains("page2.PanelLicense.Visible=False" & Environment.NewLine & "page3.PanelConfiguration.Visible=True", output)
+        Assert.Contains("lblSetupMessage.Text=Setup has been completed successfully.", output)
     End Sub
 
     <Fact>

@@ -15,7 +15,8 @@ Public Class UninstallInstallerTests
         Next
         Dim installed As String() = {Path.Combine(destination, "app.exe"), Path.Combine(destination, "bin", "lib.dll"), Path.Combine(destination, "bin", "svc.exe"),
             Path.Combine(Home, "Desktop", "app.lnk"), Path.Combine(Home, ".config", "Programs", "Co", "Prod", "app.lnk"),
-            Path.Combine(destination, "SetupLog.log"), Path.Combine(destination, "BatchSetup.bat")}
+            Path.Combine(destination, "SetupLog.log"), Path.Combine(destination, "BatchSetup.bat"), NewFile(Path.Combine(uninstaller, "5Sky.png")),
+            NewFile(Path.Combine(uninstaller, "logo.png")), NewFile(Path.Combine(uninstaller, "setup.png"))}
         ' Mono keeps a registry key as this process first read it: the values are read once, at the end.
         Dim key As String = "Software\SetupDirectorTests\Prod"
 
