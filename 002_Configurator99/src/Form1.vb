@@ -335,8 +335,8 @@ Public Class Form1
   End Function
 
   ''' <summary>
-  ''' Each manifest entry selects a hive by its ID text, opens the subkey writable, and writes one
-  ''' value; Nothing entries are skipped.
+  ''' Each manifest entry selects a hive by its ID text, opens the subkey writable, writes one
+  ''' value and closes the subkey; Nothing entries are skipped.
   ''' </summary>
   Private Sub UpdateRegistry()
    Dim Key, Subkey As Microsoft.Win32.RegistryKey
@@ -381,6 +381,7 @@ Public Class Form1
     Subkey.SetValue(RegistryKeys(i).FieldName, RegistryKeys(i).DwordValue)
     tempdword = CType(Subkey.GetValue(RegistryKeys(i).FieldName), Integer)
    End If
+   Subkey.Close()
   Next
  End Sub
 

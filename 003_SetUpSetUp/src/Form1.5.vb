@@ -423,7 +423,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Walks backwards so that removing an item does not shift the indexes still to be visited.
     ''' LightCoral is the marker for rows pinned by the setup and licence browse handlers, and those
-    ''' rows are never removed here.
+    ''' rows are never removed here; FlagSetup and FlagLicense follow their rows as rows above them go.
     ''' </summary>
     Private Sub RemoveLVI()
         Dim i As Integer
@@ -431,6 +431,8 @@ Partial Public Class Form1
         For i = lvInstallFiles.Items.Count - 1 To 0 Step -1
             If Not lvInstallFiles.Items.Item(i).BackColor.Equals(Color.LightCoral) Then
                 lvInstallFiles.Items.Item(i).Remove()
+                If i < FlagSetup Then FlagSetup -= 1
+                If i < FlagLicense Then FlagLicense -= 1
             End If
         Next
         '*** Then change color of remaining rows back to default
@@ -705,10 +707,9 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' String.Replace swaps every occurrence of the selected text, not only the selection. With key
-    ''' "Software\Old\Old", "Old" selected and company "New", the result is "Software\New\New". With
-    ''' nothing selected, the company name is appended. Nothing happens while the integer type is
-    ''' chosen.
+    ''' Only the selected span is replaced. With key "Software\Old\Old", the last "Old" selected and
+    ''' company "New", the result is "Software\Old\New". With nothing selected, the company name is
+    ''' appended. Nothing happens while the integer type is chosen.
     ''' </summary>
     Private Sub btnRegCompany_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRegCompany.Click
         '*** If Integer is selected as value, then we only allow text to be replaced by company name
@@ -719,20 +720,20 @@ Partial Public Class Form1
         Select Case LastFocus
             Case FocusOn.Key
                 If tbRegKey.SelectionLength > 0 Then
-                    tbRegKey.Text = tbRegKey.Text.Replace(tbRegKey.SelectedText, tbGenCompany.Text)
+                    tbRegKey.SelectedText = tbGenCompany.Text
                 Else
                     tbRegKey.Text += tbGenCompany.Text
                 End If
 
             Case FocusOn.Name
                 If tbRegName.SelectionLength > 0 Then
-                    tbRegName.Text = tbRegName.Text.Replace(tbRegName.SelectedText, tbGenCompany.Text)
+                    tbRegName.SelectedText = tbGenCompany.Text
                 Else
                     tbRegName.Text += tbGenCompany.Text
                 End If
             Case FocusOn.Value
                 If tbRegValue.SelectionLength > 0 Then
-                    tbRegValue.Text = tbRegValue.Text.Replace(tbRegValue.SelectedText, tbGenCompany.Text)
+                    tbRegValue.SelectedText = tbGenCompany.Text
                 Else
                     tbRegValue.Text += tbGenCompany.Text
                 End If

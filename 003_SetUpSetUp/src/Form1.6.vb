@@ -29,25 +29,24 @@ Partial Public Class Form1
             Exit Sub
         End If
         ' LastFocus records which of the three boxes the user was in before clicking. When text is
-        ' selected, String.Replace swaps every occurrence of that text in the box, not just the
-        ' selected span. For example, with key "A\A", either "A" selected and product "P", the key
-        ' becomes "P\P".
+        ' selected, only that span is replaced. For example, with key "A\A", the second "A"
+        ' selected and product "P", the key becomes "A\P".
         Select Case LastFocus
             Case FocusOn.Key
                 If tbRegKey.SelectionLength > 0 Then
-                    tbRegKey.Text = tbRegKey.Text.Replace(tbRegKey.SelectedText, tbGenProduct.Text)
+                    tbRegKey.SelectedText = tbGenProduct.Text
                 Else
                     tbRegKey.Text += tbGenProduct.Text
                 End If
             Case FocusOn.Name
                 If tbRegName.SelectionLength > 0 Then
-                    tbRegName.Text = tbRegName.Text.Replace(tbRegName.SelectedText, tbGenProduct.Text)
+                    tbRegName.SelectedText = tbGenProduct.Text
                 Else
                     tbRegName.Text += tbGenProduct.Text
                 End If
             Case FocusOn.Value
                 If tbRegValue.SelectionLength > 0 Then
-                    tbRegValue.Text = tbRegValue.Text.Replace(tbRegValue.SelectedText, tbGenProduct.Text)
+                    tbRegValue.SelectedText = tbGenProduct.Text
                 Else
                     tbRegValue.Text += tbGenProduct.Text
                 End If
@@ -65,19 +64,19 @@ Partial Public Class Form1
         Select Case LastFocus
             Case FocusOn.Key
                 If tbRegKey.SelectionLength > 0 Then
-                    tbRegKey.Text = tbRegKey.Text.Replace(tbRegKey.SelectedText, tbGenVersion.Text)
+                    tbRegKey.SelectedText = tbGenVersion.Text
                 Else
                     tbRegKey.Text += tbGenVersion.Text
                 End If
             Case FocusOn.Name
                 If tbRegName.SelectionLength > 0 Then
-                    tbRegName.Text = tbRegName.Text.Replace(tbRegName.SelectedText, tbGenVersion.Text)
+                    tbRegName.SelectedText = tbGenVersion.Text
                 Else
                     tbRegName.Text += tbGenVersion.Text
                 End If
             Case FocusOn.Value
                 If tbRegValue.SelectionLength > 0 Then
-                    tbRegValue.Text = tbRegValue.Text.Replace(tbRegValue.SelectedText, tbGenVersion.Text)
+                    tbRegValue.SelectedText = tbGenVersion.Text
                 Else
                     tbRegValue.Text += tbGenVersion.Text
                 End If
@@ -94,19 +93,19 @@ Partial Public Class Form1
         Select Case LastFocus
             Case FocusOn.Key
                 If tbRegKey.SelectionLength > 0 Then
-                    tbRegKey.Text = tbRegKey.Text.Replace(tbRegKey.SelectedText, tbGenEdition.Text)
+                    tbRegKey.SelectedText = tbGenEdition.Text
                 Else
                     tbRegKey.Text += tbGenEdition.Text
                 End If
             Case FocusOn.Name
                 If tbRegName.SelectionLength > 0 Then
-                    tbRegName.Text = tbRegName.Text.Replace(tbRegName.SelectedText, tbGenEdition.Text)
+                    tbRegName.SelectedText = tbGenEdition.Text
                 Else
                     tbRegName.Text += tbGenEdition.Text
                 End If
             Case FocusOn.Value
                 If tbRegValue.SelectionLength > 0 Then
-                    tbRegValue.Text = tbRegValue.Text.Replace(tbRegValue.SelectedText, tbGenEdition.Text)
+                    tbRegValue.SelectedText = tbGenEdition.Text
                 Else
                     tbRegValue.Text += tbGenEdition.Text
                 End If
@@ -124,19 +123,19 @@ Partial Public Class Form1
         Select Case LastFocus
             Case FocusOn.Key
                 If tbRegKey.SelectionLength > 0 Then
-                    tbRegKey.Text = tbRegKey.Text.Replace(tbRegKey.SelectedText, "[User Install Folder]")
+                    tbRegKey.SelectedText = "[User Install Folder]"
                 Else
                     tbRegKey.Text += "[User Install Folder]"
                 End If
             Case FocusOn.Name
                 If tbRegName.SelectionLength > 0 Then
-                    tbRegName.Text = tbRegName.Text.Replace(tbRegName.SelectedText, "[User Install Folder]")
+                    tbRegName.SelectedText = "[User Install Folder]"
                 Else
                     tbRegName.Text += "[User Install Folder]"
                 End If
             Case FocusOn.Value
                 If tbRegValue.SelectionLength > 0 Then
-                    tbRegValue.Text = tbRegValue.Text.Replace(tbRegValue.SelectedText, "[User Install Folder]")
+                    tbRegValue.SelectedText = "[User Install Folder]"
                 Else
                     tbRegValue.Text += "[User Install Folder]"
                 End If
@@ -154,19 +153,19 @@ Partial Public Class Form1
         Select Case LastFocus
             Case FocusOn.Key
                 If tbRegKey.SelectionLength > 0 Then
-                    tbRegKey.Text = tbRegKey.Text.Replace(tbRegKey.SelectedText, "[Applicatio Startup Directory]")
+                    tbRegKey.SelectedText = "[Applicatio Startup Directory]"
                 Else
                     tbRegKey.Text += "[Applicatio Startup Directory]"
                 End If
             Case FocusOn.Name
                 If tbRegName.SelectionLength > 0 Then
-                    tbRegName.Text = tbRegName.Text.Replace(tbRegName.SelectedText, "[Applicatio Startup Directory]")
+                    tbRegName.SelectedText = "[Applicatio Startup Directory]"
                 Else
                     tbRegName.Text += "[Applicatio Startup Directory]"
                 End If
             Case FocusOn.Value
                 If tbRegValue.SelectionLength > 0 Then
-                    tbRegValue.Text = tbRegValue.Text.Replace(tbRegValue.SelectedText, "[Applicatio Startup Directory]")
+                    tbRegValue.SelectedText = "[Applicatio Startup Directory]"
                 Else
                     tbRegValue.Text += "[Applicatio Startup Directory]"
                 End If
@@ -184,19 +183,19 @@ Partial Public Class Form1
         Select Case LastFocus
             Case FocusOn.Key
                 If tbRegKey.SelectionLength > 0 Then
-                    tbRegKey.Text = tbRegKey.Text.Replace(tbRegKey.SelectedText, path.DirectorySeparatorChar)
+                    tbRegKey.SelectedText = path.DirectorySeparatorChar
                 Else
                     tbRegKey.Text += path.DirectorySeparatorChar
                 End If
             Case FocusOn.Name
                 If tbRegName.SelectionLength > 0 Then
-                    tbRegName.Text = tbRegName.Text.Replace(tbRegName.SelectedText, path.DirectorySeparatorChar)
+                    tbRegName.SelectedText = path.DirectorySeparatorChar
                 Else
                     tbRegName.Text += path.DirectorySeparatorChar
                 End If
             Case FocusOn.Value
                 If tbRegValue.SelectionLength > 0 Then
-                    tbRegValue.Text = tbRegValue.Text.Replace(tbRegValue.SelectedText, path.DirectorySeparatorChar)
+                    tbRegValue.SelectedText = path.DirectorySeparatorChar
                 Else
                     tbRegValue.Text += path.DirectorySeparatorChar
                 End If
@@ -214,19 +213,19 @@ Partial Public Class Form1
         Select Case LastFocus
             Case FocusOn.Key
                 If tbRegKey.SelectionLength > 0 Then
-                    tbRegKey.Text = tbRegKey.Text.Replace(tbRegKey.SelectedText, "Software")
+                    tbRegKey.SelectedText = "Software"
                 Else
                     tbRegKey.Text += "Software"
                 End If
             Case FocusOn.Name
                 If tbRegName.SelectionLength > 0 Then
-                    tbRegName.Text = tbRegName.Text.Replace(tbRegName.SelectedText, "Software")
+                    tbRegName.SelectedText = "Software"
                 Else
                     tbRegName.Text += "Software"
                 End If
             Case FocusOn.Value
                 If tbRegValue.SelectionLength > 0 Then
-                    tbRegValue.Text = tbRegValue.Text.Replace(tbRegValue.SelectedText, "Software")
+                    tbRegValue.SelectedText = "Software"
                 Else
                     tbRegValue.Text += "Software"
                 End If
@@ -466,21 +465,11 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Returns False at the first failed or cancelled copy, so FinishOff stops before writing a
-    ''' manifest. The steps run in order: list the uninstaller rows, copy the general-tab files,
-    ''' copy the support DLLs and build outputs, move Installer.exe out, copy the uninstaller files,
-    ''' and fill pi.
+    ''' manifest. The steps run in order: copy the general-tab files, copy the support DLLs and
+    ''' build outputs, move Installer.exe out, copy the uninstaller files and list their rows, and
+    ''' fill pi.
     ''' </summary>
     Private Function MoveSetupFiles() As Boolean
-        'Add Uninstall.exe file into file list
-        If rbGenUninstall.Checked = True Then
-            ' These rows only add entries to the manifest's file list; the uninstaller binaries
-            ' themselves are copied into UninstallDestination further down.
-            ListSetupFiles("Uninstaller\Uninstall.exe", True)
-            ListSetupFiles("Uninstaller\SetUpManifest.dll")
-            ListSetupFiles("Uninstaller\Interop.IWshRuntimeLibrary.dll")
-            ListSetupFiles("Uninstaller\Setup.manifest")
-        End If
-
         'Move files into deployment package
         SetupFolder = StagingFolder & path.DirectorySeparatorChar & "SetupDirector"
         ' SetupFolder and UninstallDestination are form fields, and WriteManifest reads
@@ -553,6 +542,13 @@ Partial Public Class Form1
             If CopyFileToDestination(UninstallerDir & "\Uninstall.exe", UninstallDestination) = False Then Return False
             If CopyFileToDestination(SetupDir & "\SetUpManifest.dll", UninstallDestination) = False Then Return False
             If CopyFileToDestination(Configurator99Dir & "\Interop.IWshRuntimeLibrary.dll", UninstallDestination) = False Then Return False
+            'Add Uninstall.exe file into file list
+            ' These rows only add entries to the manifest's file list, and only once every copy has
+            ' succeeded, so a Finish run again after a failed one lists them once.
+            ListSetupFiles("Uninstaller\Uninstall.exe", True)
+            ListSetupFiles("Uninstaller\SetUpManifest.dll")
+            ListSetupFiles("Uninstaller\Interop.IWshRuntimeLibrary.dll")
+            ListSetupFiles("Uninstaller\Setup.manifest")
         End If
         ' pi is the shared ProductInfo that WriteManifest serializes later; its general fields are
         ' filled only here, after every copy has succeeded.
@@ -584,7 +580,7 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Copies a file into dest under its own name and returns False when the user declines an
-    ''' overwrite or a file cannot be opened; callers stop packaging on False.
+    ''' overwrite or a file cannot be opened or copied; callers stop packaging on False.
     ''' </summary>
     Public Function CopyFileToDestination(ByVal fileToCopy As String, ByVal dest As String) As Boolean
         Dim FromStream, ToStream As Stream
@@ -612,6 +608,7 @@ Partial Public Class Form1
                 CopyData(FromStream, ToStream) 'Do the copy
             Catch e As Exception  'Report problems
                 MsgBox("Copy Error" & e.Message)
+                Return False
             Finally  'Close files
                 FromStream.Close()
                 ToStream.Close()
@@ -630,7 +627,8 @@ Partial Public Class Form1
     ''' <summary>
     ''' Copies in chunks until Read returns 0, which marks the end of the stream. Each Write uses
     ''' NumRead, so a final partial chunk is written exactly. ByteBuf(BufSize) has an upper bound of
-    ''' 4096, that is 4097 bytes, but each Read asks for at most 4096.
+    ''' 4096, that is 4097 bytes, but each Read asks for at most 4096. A read or write error is shown
+    ''' and passed on to CopyFileToDestination.
     ''' </summary>
     Private Sub CopyData(ByVal FromStream As Stream, ByVal ToStream As Stream)
         Dim BufSize As Integer = 4096
@@ -645,6 +643,7 @@ Partial Public Class Form1
             Loop
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "-C")
+            Throw
         End Try
     End Sub
 

@@ -70,16 +70,18 @@ Public Class Form1
             ManifestFolder = SolutionFolder
         End If
         'load in the manifest file
+        Dim sw As IO.FileStream
         Try
-            Dim sw As IO.FileStream
             Dim ser As XmlSerializer = New XmlSerializer(GetType(SetUpManifest.ProductInfo))
             sw = New IO.FileStream(ManifestFolder + System.IO.Path.DirectorySeparatorChar + "Setup.manifest", IO.FileMode.Open)
-            ' Any failure in this block returns before the branding, labels and page panels below
-            ' are set up, so every later step depends on this load succeeding.
+            ' Any failure in this block closes the form before the branding, labels and page panels
+            ' below are set up, so every later step depends on this load succeeding.
             sm = ser.Deserialize(sw)
             sw.Close()
         Catch ex As Exception
+            If Not sw Is Nothing Then sw.Close()
             MsgBox(ProjectFolder + System.IO.Path.DirectorySeparatorChar + "Setup.manifest not found.")
+            Me.Close()
             Return
         End Try
 

@@ -91,9 +91,13 @@ Public Class NetComponent
 
         'Get the value and convert it to a string.
 
-        strFolderName = CStr(objRegKey.GetValue("InstalledFolder"))
+        If Not objRegKey Is Nothing Then
+            strFolderName = CStr(objRegKey.GetValue("InstalledFolder"))
+            objRegKey.Close()
+        End If
         ' The working directory comes from the InstalledFolder value under
-        ' HKLM\Software\SampleProject, and the relative file name is resolved there.
+        ' HKLM\Software\SampleProject, and the relative file name is resolved there; without that
+        ' key it stays empty and the file name is looked up as from the current folder.
         proc.StartInfo.WorkingDirectory = strFolderName
         ' The URL stored by setURL is passed as a single quoted command-line argument.
         proc.StartInfo.Arguments = QuoteArgument(_url)

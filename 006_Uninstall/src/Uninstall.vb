@@ -50,7 +50,10 @@ Module Uninstall
         For i As Integer = 1 To pi.RegistryKeyLength - 1
             Dim reg As SetUpManifest.RegistryKey = pi.GetRegistryKey(i)
             Dim Key As RegistryKey = RootKey(reg.ID).OpenSubKey(reg.Key, True)
-            If Key IsNot Nothing Then Key.DeleteValue(reg.FieldName, False)
+            If Key IsNot Nothing Then
+                Key.DeleteValue(reg.FieldName, False)
+                Key.Close()
+            End If
         Next
         MsgBox(pi.Product & " has been removed.")
     End Sub

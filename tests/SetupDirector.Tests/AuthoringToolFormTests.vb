@@ -152,6 +152,32 @@ Public Class AuthoringToolFormTests
     End Sub
 
     <Fact>
+    Public Sub A5_RowsPinnedBelowTheStagingRowsAreRewrittenAfterANewStagingFolder()
+        Dim folder As String = NewFolder()
+        f.TabControl1.SelectedTab = f.tabFiles
+        Using New Answerer(NewStaging())
+            f.btnFilCreateStagingFolder.PerformClick()
+        End Using
+        f.TabControl1.SelectedTab = f.tabGeneral
+        Using New Answerer(NewFile(Path.Combine(folder, "Setup.exe")), NewFile(Path.Combine(folder, "License.txt")))
+            f.btnGenBrowseSetup.PerformClick()
+            f.btnGenBrowseLicense.PerformClick()
+        End Using
+        f.TabControl1.SelectedTab = f.tabFiles
+        Using New Answerer(NewStaging())
+            f.btnFilCreateStagingFolder.PerformClick()
+        End Using
+        Dim staged As String() = Rows().Skip(2).ToArray()
+        f.TabControl1.SelectedTab = f.tabGeneral
+        Using New Answerer(NewFile(Path.Combine(folder, "Other.exe")), NewFile(Path.Combine(folder, "License.htm")))
+            f.btnGenBrowseSetup.PerformClick()
+            f.btnGenBrowseLicense.PerformClick()
+        End Using
+        Assert.Equal({"[User Install Folder]\SetupDirector/Other.exe", "[User Install Folder]\SetupDirector/License.htm"}, Rows().Take(2))
+        Assert.Equal(staged, Rows().Skip(2))
+    End Sub
+
+    <Fact>
     Public Sub A6_RegistryImportTurnsARegFileIntoEntries()
         f.TabControl1.SelectedTab = f.tabRegistry
         Dim reg As String = NewFile(Path.Combine(NewFolder(), "App.reg"), String.Join(vbCrLf, {"Windows Registry Editor Version 5.00", "",
@@ -167,19 +193,19 @@ Public Class AuthoringToolFormTests
     End Sub
 
     <Fact>
-    Public Sub A7_InsertButtonsReplaceEveryOccurrenceOrAppendButNotInIntegerMode()
+    Public Sub A7_InsertButtonsReplaceTheSelectionOrAppendButNotInIntegerMode()
         f.TabControl1.SelectedTab = f.tabRegistry
         f.tbGenCompany.Text = "New"
         f.tbGenProduct.Text = "Prod"
         f.tbRegKey.Text = "Software\Old\Old"
         CallPrivate("tbRegKey_GotFocus", Nothing, Nothing)
-        f.tbRegKey.Select(9, 3)
+        f.tbRegKey.Select(13, 3)
         f.btnRegCompany.PerformClick()
-        Assert.Equal("Software\New\New", f.tbRegKey.Text)
+        Assert.Equal("Software\Old\New", f.tbRegKey.Text)
         f.tbRegKey.Select(0, 0)
         f.btnRegSeparator.PerformClick()
         f.btnRegProduct.PerformClick()
-        Assert.Equal("Software\New\New" & Path.DirectorySeparatorChar & "Prod", f.tbRegKey.Text)
+        Assert.Equal("Software\Old\New" & Path.DirectorySeparatorChar & "Prod", f.tbRegKey.Text)
 
         CallPrivate("tbRegValue_GotFocus", Nothing, Nothing)
         f.btnRegUserInstallDirectory.PerformClick()

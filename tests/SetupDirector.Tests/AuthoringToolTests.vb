@@ -90,11 +90,16 @@ Public Class AuthoringToolTests
             "[User Install Folder]" & sep & "Uninstaller\Setup.manifest"}, rows)
         Assert.True(pi.InstallFiles(4).StartMenu)
 
-        ' With no licence picked either, the licence field stays empty too.
+        ' With no licence picked either, the licence field stays empty too. A Finish cancelled at the
+        ' overwrite question and done again lists the uninstaller once.
         Dim bare As String = Path.Combine(NewFolder(), "Staging")
         NewFile(Path.Combine(bare, "app.exe"))
-        Drive(Bin, "SetUpSetUp.exe", {"@tbGenCompany=Co", "@tbGenProduct=Bare", "@Button1", "@btnFilCreateStagingFolder", bare, "@Button1", "Yes", "@Button1", "OK"})
-        Assert.Equal("", ReadManifest(Path.Combine(bare, "SetupDirector", "Setup.manifest")).LicenseAgreement)
+        NewFile(Path.Combine(bare, "SetupDirector", "Setup.exe"))
+        Drive(Bin, "SetUpSetUp.exe", {"@tbGenCompany=Co", "@tbGenProduct=Bare", "@Button1", "@btnFilCreateStagingFolder", bare, "@Button1", "Yes",
+            "@Button1", "Cancel", "@Button1", "OK", "OK"})
+        pi = ReadManifest(Path.Combine(bare, "SetupDirector", "Setup.manifest"))
+        Assert.Equal("", pi.LicenseAgreement)
+        Assert.Single(pi.InstallFiles.Skip(1).Where(Function(r) r.InstallFilePath.EndsWith("Uninstall.exe")))
     End Sub
 
     <Fact>

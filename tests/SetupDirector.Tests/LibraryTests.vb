@@ -68,6 +68,12 @@ Public Class LibraryTests
         component.LaunchWindowsApplication1()
         Assert.True(WaitForFile(reply))
         Assert.Equal(url, File.ReadAllText(reply))
+
+        ' Without the key, the program is looked up from the current folder.
+        File.Delete(reply)
+        Registry.LocalMachine.DeleteSubKeyTree("Software\SampleProject")
+        Call New NetComponent().LaunchWindowsApplication1()
+        Assert.True(WaitForFile(reply))
     End Sub
 
 End Class

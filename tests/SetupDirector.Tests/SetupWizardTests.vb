@@ -41,9 +41,10 @@ Public Class SetupWizardTests
         File.Move(Path.Combine(setupDirector, "Setup.manifest"), Path.Combine(sol, "Setup.manifest"))
         Assert.Contains("lblCompany.Text=Co", Drive(setupDirector, "Setup.exe", {"@?lblCompany.Text", "@llExit_LinkClicked"}))
         File.Delete(Path.Combine(sol, "Setup.manifest"))
-        output = Drive(setupDirector, "Setup.exe", {"OK", "@?lblCompany.Text", "@llExit_LinkClicked"})
+        ' With none, Setup ends after saying so.
+        output = Drive(setupDirector, "Setup.exe", {"OK"})
         Assert.Contains("Message: " & setupDirector & Path.DirectorySeparatorChar & "Setup.manifest not found.", output)
-        Assert.Contains("lblCompany.Text=company", output)
+        Assert.Contains("Ended", output)
     End Sub
 
     <Fact>
