@@ -537,7 +537,7 @@ Partial Public Class Form1
         'Add uninstall.exe file into uninstall folder
         If rbGenUninstall.Checked = True Then
             ' The uninstaller folder receives Uninstall.exe plus the same SetUpManifest.dll and
-            ' WSH interop used by the setup, matching the rows listed at the top of this function.
+            ' WSH interop used by the setup, matching the rows listed after them.
             Dim UninstallerDir As String = SolutionFolder & "\Uninstall\bin"
             If CopyFileToDestination(UninstallerDir & "\Uninstall.exe", UninstallDestination) = False Then Return False
             If CopyFileToDestination(SetupDir & "\SetUpManifest.dll", UninstallDestination) = False Then Return False
