@@ -1,3 +1,7 @@
+Option Strict Off
+Option Explicit On
+
+Imports VB = Microsoft.VisualBasic
 Imports Microsoft.VisualBasic
 Imports System
 Imports System.ComponentModel
@@ -5,6 +9,9 @@ Imports System.IO
 Imports SetUpManifest
 Imports System.Windows.Forms.ToolTip
 Imports Microsoft.Win32
+Imports System.Drawing.Bitmap
+Imports System.Drawing
+Imports IWshRuntimeLibrary
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
