@@ -132,7 +132,7 @@ Public Class Form1
    Dim installFiles As InstallFile() = pi.InstallFiles
 
    Dim fileTargetFolder As String
-   Dim fileSourceFolder As String
+   Dim fileDestinationFolder As String
    Dim fileSource As String
 
     For i As Integer = 1 To fileTotal - 1
@@ -150,30 +150,29 @@ Public Class Form1
        End If
 
        fileSource = pi.InstallationSource & fileTargetFolder & Path.GetFileName(InstallFile.InstallFilePath)
-       ' Despite its name, fileSourceFolder holds the destination folder, always ending in "\" as
-       ' CopyFileToDestination needs.
-       fileSourceFolder = pi.InstallationDestination & fileTargetFolder
+       ' The destination folder always ends in "\", as CopyFileToDestination needs.
+       fileDestinationFolder = pi.InstallationDestination & fileTargetFolder
 
        ' Entries under \SetupDirector\ are not copied or logged, but shortcuts and batch lines
        ' below are still created for them.
        If fileTargetFolder <> (Path.DirectorySeparatorChar & "SetupDirector" & Path.DirectorySeparatorChar) Then  'don't copy setup director directory this is done by setup
-           CopyFileToDestination(fileSource, fileSourceFolder)
-        logFile.WriteLine(fileSource & " copied to ==>" & fileSourceFolder)
+           CopyFileToDestination(fileSource, fileDestinationFolder)
+        logFile.WriteLine(fileSource & " copied to ==>" & fileDestinationFolder)
        End If
 
      ' Shortcuts and batch commands all point at the installed copy in the destination, not at
      ' the source file; a shortcut is made only where the user chose its kind in Setup.
      If InstallFile.Desktop AndAlso pi.UserSelectDesktopShortcut Then 'Add Shortcuts to the Desktop
-      AddToDesktop(fileSourceFolder & Path.GetFileName(InstallFile.InstallFilePath))
+      AddToDesktop(fileDestinationFolder & Path.GetFileName(InstallFile.InstallFilePath))
      End If
      If InstallFile.StartMenu AndAlso pi.UserSelectStartMenu Then 'Add Shortcuts to the Start Menu/[Company]/[App Name]
-      AddToStartMenu(fileSourceFolder & Path.GetFileName(InstallFile.InstallFilePath))
+      AddToStartMenu(fileDestinationFolder & Path.GetFileName(InstallFile.InstallFilePath))
      End If
        If InstallFile.RegisterAsComPlus Then ' Register Files needing COM+ registration
-           AddComPlus(fileSourceFolder & Path.GetFileName(InstallFile.InstallFilePath))
+           AddComPlus(fileDestinationFolder & Path.GetFileName(InstallFile.InstallFilePath))
        End If
        If InstallFile.InstallAsWindowsService Then ' register files needing to be installed as Windows Service
-           AddToWinService(fileSourceFolder & Path.GetFileName(InstallFile.InstallFilePath))
+           AddToWinService(fileDestinationFolder & Path.GetFileName(InstallFile.InstallFilePath))
        End If
    Next
 

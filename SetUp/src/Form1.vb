@@ -197,9 +197,9 @@ Public Class Form1
         ' The page forms' buttons are wired here rather than with Handles, because the controls
         ' belong to other forms. The handlers run on Form1 and use its sm state.
         AddHandler page3.btnBrowse.Click, AddressOf btnBrowse_Click
-        PlaceholderPanel.Controls.Add(page4.PanelRestrtWindows)
-        page4.PanelRestrtWindows.Top = 25
-        page4.PanelRestrtWindows.Left = 50
+        PlaceholderPanel.Controls.Add(page4.PanelRestartWindows)
+        page4.PanelRestartWindows.Top = 25
+        page4.PanelRestartWindows.Left = 50
         AddHandler page4.btnRebootNow.Click, AddressOf btnRebootNow_Click
         AddHandler page4.btnRebootLater.Click, AddressOf btnRebootLater_Click
 
@@ -359,7 +359,7 @@ Public Class Form1
             cbShowReadMe.Checked = True
         ElseIf sm.RebootRequired Then
             PanelStart.Visible = False
-            page4.PanelRestrtWindows.Visible = True
+            page4.PanelRestartWindows.Visible = True
             Return
         End If
 
@@ -440,7 +440,7 @@ Public Class Form1
         ' page until one of its buttons ends it.
         If sm.RebootRequired Then
             PanelStart.Visible = False
-            page4.PanelRestrtWindows.Visible = True
+            page4.PanelRestartWindows.Visible = True
         Else
             If cbLaunchApplication.Checked Then
                 If Not sm.MainApplication Is Nothing Then

@@ -16,10 +16,10 @@ Partial Class Form4
     Private components As System.ComponentModel.IContainer
 
     ''' <summary>
-    ''' Form1 moves PanelRestrtWindows into its own window and handles both buttons there; this
+    ''' Form1 moves PanelRestartWindows into its own window and handles both buttons there; this
     ''' form itself is never shown.
     ''' </summary>
-    Friend WithEvents PanelRestrtWindows As System.Windows.Forms.Panel
+    Friend WithEvents PanelRestartWindows As System.Windows.Forms.Panel
     Friend WithEvents btnRebootNow As System.Windows.Forms.Button
     Friend WithEvents btnRebootLater As System.Windows.Forms.Button
 
@@ -27,22 +27,22 @@ Partial Class Form4
     'It can be modified using the Windows Form Designer. 
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
-        Me.PanelRestrtWindows = New System.Windows.Forms.Panel()
+        Me.PanelRestartWindows = New System.Windows.Forms.Panel()
         Me.btnRebootNow = New System.Windows.Forms.Button()
         Me.btnRebootLater = New System.Windows.Forms.Button()
-        Me.PanelRestrtWindows.SuspendLayout()
+        Me.PanelRestartWindows.SuspendLayout()
         Me.SuspendLayout()
         '
-        'PanelRestrtWindows
+        'PanelRestartWindows
         '
-        Me.PanelRestrtWindows.BackColor = System.Drawing.Color.Transparent
-        Me.PanelRestrtWindows.Controls.Add(Me.btnRebootNow)
-        Me.PanelRestrtWindows.Controls.Add(Me.btnRebootLater)
-        Me.PanelRestrtWindows.Location = New System.Drawing.Point(50, 25)
-        Me.PanelRestrtWindows.Name = "PanelRestrtWindows"
-        Me.PanelRestrtWindows.Size = New System.Drawing.Size(540, 245)
-        Me.PanelRestrtWindows.TabIndex = 0
-        Me.PanelRestrtWindows.Visible = False
+        Me.PanelRestartWindows.BackColor = System.Drawing.Color.Transparent
+        Me.PanelRestartWindows.Controls.Add(Me.btnRebootNow)
+        Me.PanelRestartWindows.Controls.Add(Me.btnRebootLater)
+        Me.PanelRestartWindows.Location = New System.Drawing.Point(50, 25)
+        Me.PanelRestartWindows.Name = "PanelRestartWindows"
+        Me.PanelRestartWindows.Size = New System.Drawing.Size(540, 245)
+        Me.PanelRestartWindows.TabIndex = 0
+        Me.PanelRestartWindows.Visible = False
         '
         'btnRebootNow
         '
@@ -66,10 +66,10 @@ Partial Class Form4
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 12)
         Me.ClientSize = New System.Drawing.Size(640, 477)
-        Me.Controls.Add(Me.PanelRestrtWindows)
+        Me.Controls.Add(Me.PanelRestartWindows)
         Me.Name = "Form4"
         Me.Text = "Restart Windows"
-        Me.PanelRestrtWindows.ResumeLayout(False)
+        Me.PanelRestartWindows.ResumeLayout(False)
         Me.ResumeLayout(False)
 
     End Sub

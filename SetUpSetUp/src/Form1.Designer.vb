@@ -36,7 +36,7 @@ Partial Public Class Form1
         Me.tbGenSetupImage = New System.Windows.Forms.TextBox
         Me.LabelSetupImage = New System.Windows.Forms.Label
         Me.tbGenLogoImage = New System.Windows.Forms.TextBox
-        Me.tbGenLogoFile = New System.Windows.Forms.Label
+        Me.lbGenLogoFile = New System.Windows.Forms.Label
         Me.Label5 = New System.Windows.Forms.Label
         Me.tbGenEdition = New System.Windows.Forms.TextBox
         Me.Label4 = New System.Windows.Forms.Label
@@ -71,7 +71,7 @@ Partial Public Class Form1
         Me.btnRegSeparator = New System.Windows.Forms.Button
         Me.btnRegUserInstallDirectory = New System.Windows.Forms.Button
         Me.btnRegEdition = New System.Windows.Forms.Button
-        Me.btnRegVerion = New System.Windows.Forms.Button
+        Me.btnRegVersion = New System.Windows.Forms.Button
         Me.btnRegProduct = New System.Windows.Forms.Button
         Me.btnRegCompany = New System.Windows.Forms.Button
         Me.tbRegValue = New System.Windows.Forms.TextBox
@@ -199,7 +199,7 @@ Partial Public Class Form1
         Me.tabGeneral.Controls.Add(Me.tbGenSetupImage)
         Me.tabGeneral.Controls.Add(Me.LabelSetupImage)
         Me.tabGeneral.Controls.Add(Me.tbGenLogoImage)
-        Me.tabGeneral.Controls.Add(Me.tbGenLogoFile)
+        Me.tabGeneral.Controls.Add(Me.lbGenLogoFile)
         Me.tabGeneral.Controls.Add(Me.Label5)
         Me.tabGeneral.Controls.Add(Me.tbGenEdition)
         Me.tabGeneral.Controls.Add(Me.Label4)
@@ -471,15 +471,15 @@ Partial Public Class Form1
         Me.tbGenLogoImage.TabIndex = 99
         Me.tbGenLogoImage.Text = ""
         '
-        'tbGenLogoFile
+        'lbGenLogoFile
         '
-        Me.tbGenLogoFile.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.tbGenLogoFile.Location = New System.Drawing.Point(112, 336)
-        Me.tbGenLogoFile.Name = "tbGenLogoFile"
-        Me.tbGenLogoFile.Size = New System.Drawing.Size(112, 23)
-        Me.tbGenLogoFile.TabIndex = 99
-        Me.tbGenLogoFile.Text = "Logo image file:"
-        Me.tbGenLogoFile.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.lbGenLogoFile.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.lbGenLogoFile.Location = New System.Drawing.Point(112, 336)
+        Me.lbGenLogoFile.Name = "lbGenLogoFile"
+        Me.lbGenLogoFile.Size = New System.Drawing.Size(112, 23)
+        Me.lbGenLogoFile.TabIndex = 99
+        Me.lbGenLogoFile.Text = "Logo image file:"
+        Me.lbGenLogoFile.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'Label5
         '
@@ -784,7 +784,7 @@ Partial Public Class Form1
         Me.GroupBox4.Controls.Add(Me.btnRegSeparator)
         Me.GroupBox4.Controls.Add(Me.btnRegUserInstallDirectory)
         Me.GroupBox4.Controls.Add(Me.btnRegEdition)
-        Me.GroupBox4.Controls.Add(Me.btnRegVerion)
+        Me.GroupBox4.Controls.Add(Me.btnRegVersion)
         Me.GroupBox4.Controls.Add(Me.btnRegProduct)
         Me.GroupBox4.Controls.Add(Me.btnRegCompany)
         Me.GroupBox4.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
@@ -830,13 +830,13 @@ Partial Public Class Form1
         Me.btnRegEdition.TabIndex = 3
         Me.btnRegEdition.Text = "Edition"
         '
-        'btnRegVerion
+        'btnRegVersion
         '
-        Me.btnRegVerion.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.btnRegVerion.Location = New System.Drawing.Point(168, 24)
-        Me.btnRegVerion.Name = "btnRegVerion"
-        Me.btnRegVerion.TabIndex = 2
-        Me.btnRegVerion.Text = "Version"
+        Me.btnRegVersion.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.btnRegVersion.Location = New System.Drawing.Point(168, 24)
+        Me.btnRegVersion.Name = "btnRegVersion"
+        Me.btnRegVersion.TabIndex = 2
+        Me.btnRegVersion.Text = "Version"
         '
         'btnRegProduct
         '

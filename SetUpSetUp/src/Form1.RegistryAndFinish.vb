@@ -57,7 +57,7 @@ Partial Public Class Form1
     ''' Same insert-or-replace pattern as the product button, using the version text from the
     ''' general tab.
     ''' </summary>
-    Private Sub btnRegVerion_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRegVerion.Click
+    Private Sub btnRegVersion_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRegVersion.Click
         If rbRegIntegerType.Checked = True Then
             Exit Sub
         End If

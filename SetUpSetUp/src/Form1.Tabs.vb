@@ -551,7 +551,7 @@ Partial Public Class Form1
     '*** for registry items
     '*****************************************************************************************************
 
-    Private Sub btnRgImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRegImport.Click
+    Private Sub btnRegImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRegImport.Click
         ' Clears the registry fields, then calls ReadRegFile repeatedly. Each call adds at most
         ' one entry and returns True. When the file runs out, the reader is closed and False ends
         ' the loop. rg is a form-level field shared with ReadRegFile.
@@ -575,7 +575,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Reads lines until one matches, then handles that single line and returns True. Lines
     ''' matching no pattern, such as a header or blank line, are skipped. The loop peeks the field
-    ''' rg but reads from sr, which btnRgImport passes as rg, so both are the same reader.
+    ''' rg but reads from sr, which btnRegImport_Click passes as rg, so both are the same reader.
     ''' </summary>
     Private Function ReadRegFile(ByVal sr As IO.StreamReader) As Boolean
         '*** Look for Full key (i.e. "[Something]"

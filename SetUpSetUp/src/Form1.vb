@@ -72,11 +72,7 @@ Partial Public Class Form1
     Friend WithEvents tbGenBgmFile As System.Windows.Forms.TextBox
     Friend WithEvents tbGenSetupMessage As System.Windows.Forms.TextBox
     Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
-    ''' <summary>
-    ''' Despite its tb prefix this field is a Label, not a TextBox, so the user cannot edit its
-    ''' text. Code that expects TextBox members on it will not compile.
-    ''' </summary>
-    Friend WithEvents tbGenLogoFile As System.Windows.Forms.Label
+    Friend WithEvents lbGenLogoFile As System.Windows.Forms.Label
     Friend WithEvents Label11 As System.Windows.Forms.Label
     Friend WithEvents tbGenCompany As System.Windows.Forms.TextBox
     Friend WithEvents tbGenProduct As System.Windows.Forms.TextBox
@@ -150,7 +146,7 @@ Partial Public Class Form1
     Friend WithEvents Label9 As System.Windows.Forms.Label
     Friend WithEvents btnRegProduct As System.Windows.Forms.Button
     Friend WithEvents Button3 As System.Windows.Forms.Button
-    Friend WithEvents btnRegVerion As System.Windows.Forms.Button
+    Friend WithEvents btnRegVersion As System.Windows.Forms.Button
     Friend WithEvents btnRegEdition As System.Windows.Forms.Button
     Friend WithEvents btnRegUserInstallDirectory As System.Windows.Forms.Button
     Friend WithEvents btnRegSeparator As System.Windows.Forms.Button

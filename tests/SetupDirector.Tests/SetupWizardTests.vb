@@ -124,16 +124,16 @@ Public Class SetupWizardTests
         Dim setupDirector As String = Path.Combine(package, "SetupDirector")
         Dim manifest As String = File.ReadAllText(Path.Combine(setupDirector, "Setup.manifest"))
         Dim output As String = Drive(setupDirector, "Setup.exe", {"@llNext_LinkClicked", "@llNext_LinkClicked", "@?btnLaunchApplication.Visible",
-            "@?btnLaunchApplication.Enabled", "@?cbLaunchApplication.Visible", "@?page4.PanelRestrtWindows.Visible", "@llExit_LinkClicked"})
+            "@?btnLaunchApplication.Enabled", "@?cbLaunchApplication.Visible", "@?page4.PanelRestartWindows.Visible", "@llExit_LinkClicked"})
         Assert.Contains("btnLaunchApplication.Visible=True" & Environment.NewLine & "btnLaunchApplication.Enabled=False" & Environment.NewLine &
-            "cbLaunchApplication.Visible=False" & Environment.NewLine & "page4.PanelRestrtWindows.Visible=False", output)
+            "cbLaunchApplication.Visible=False" & Environment.NewLine & "page4.PanelRestartWindows.Visible=False", output)
         ' A test run writes no manifest and starts no installer.
         Assert.Equal(manifest, File.ReadAllText(Path.Combine(setupDirector, "Setup.manifest")))
         Assert.False(Directory.Exists(Path.Combine(package, "Uninstaller")))
 
         WriteManifest(New ProductInfo With {.UserName = "x", .TestRun = True, .RebootRequired = True}, Path.Combine(setupDirector, "Setup.manifest"))
-        output = Drive(setupDirector, "Setup.exe", {"@llNext_LinkClicked", "@llNext_LinkClicked", "@?page4.PanelRestrtWindows.Visible", "@page4.btnRebootNow", "OK"})
-        Assert.Contains("page4.PanelRestrtWindows.Visible=True", output)
+        output = Drive(setupDirector, "Setup.exe", {"@llNext_LinkClicked", "@llNext_LinkClicked", "@?page4.PanelRestartWindows.Visible", "@page4.btnRebootNow", "OK"})
+        Assert.Contains("page4.PanelRestartWindows.Visible=True", output)
         Assert.Contains("Ended", output)
         Dim command As String = If(Environment.OSVersion.Platform = PlatformID.Win32NT, "Shutdown.exe -r", "RUNDLL32 SHELL32.DLL,SHExitWindowsEx 2")
         Assert.Equal(command, File.ReadAllText(Path.Combine(setupDirector, "reboot.bat")).Trim())
