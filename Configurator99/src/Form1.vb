@@ -136,8 +136,7 @@ Public Class Form1
    Dim fileSource As String
 
     For i As Integer = 1 To fileTotal - 1
-     Dim InstallFile As New InstallFile
-     InstallFile = installFiles(i)
+     Dim InstallFile As InstallFile = installFiles(i)
 
        ' Example: "[User Install Folder]\bin\app.exe" gives "\bin", which becomes "\bin\"; a root
        ' file such as "[User Install Folder]\app.exe" gives "\", which falls to the else branch
@@ -260,7 +259,6 @@ Public Class Form1
    ''' file's first icon.
    ''' </summary>
    Private Sub AddToDesktop(ByVal pgm As String)
-       Dim pgmName As String = Path.GetFileName(pgm)
        Dim shortcutName As String = Path.GetFileNameWithoutExtension(pgm)
 
        Dim shell As New IWshRuntimeLibrary.WshShell()
@@ -279,7 +277,6 @@ Public Class Form1
    End Sub
 
    Private Sub AddToStartMenu(ByVal pgm As String)
-       Dim pgmName As String = Path.GetFileName(pgm)
        Dim shortcutName As String = Path.GetFileNameWithoutExtension(pgm)
 
        Dim shell As New IWshRuntimeLibrary.WshShell()
@@ -321,15 +318,13 @@ Public Class Form1
   ''' for example "4.0.30319.42000" becomes "%windir%\Microsoft.Net\Framework\v4.0.30319".
   ''' </summary>
   Private Function GetNetPath() As String
-     Dim str As String
      Dim i As Integer
      Dim netver As String
      Dim winPath As String = Environment.GetEnvironmentVariable("windir")
 
      netver = Environment.Version.ToString
      i = netver.LastIndexOf(".")
-     str = winPath & System.IO.Path.DirectorySeparatorChar & "Microsoft.Net\Framework\" & ("v" & netver.Substring(0, i))
-     Return str
+     Return winPath & System.IO.Path.DirectorySeparatorChar & "Microsoft.Net\Framework\v" & netver.Substring(0, i)
 
   End Function
 
@@ -339,8 +334,6 @@ Public Class Form1
   ''' </summary>
   Private Sub UpdateRegistry()
    Dim Key, Subkey As Microsoft.Win32.RegistryKey
-   Dim tempstr As String
-   Dim tempdword As Integer
    Dim keyTotal As Integer = pi.RegistryKeyLength
    Dim RegistryKeys As SetUpManifest.RegistryKey()
 
@@ -375,10 +368,8 @@ Public Class Form1
     ' "C:\Apps\X\app.exe"; the replaced text is also stored back into the manifest object.
     RegistryKeys(i).StringValue = RegistryKeys(i).StringValue.Replace("[User Install Folder]", pi.InstallationDestination)
     Subkey.SetValue(RegistryKeys(i).FieldName, RegistryKeys(i).StringValue)
-    tempstr = CType(Subkey.GetValue(RegistryKeys(i).FieldName), String)
    Else
     Subkey.SetValue(RegistryKeys(i).FieldName, RegistryKeys(i).DwordValue)
-    tempdword = CType(Subkey.GetValue(RegistryKeys(i).FieldName), Integer)
    End If
    Subkey.Close()
   Next

@@ -43,7 +43,6 @@ Public Class NetComponent
     Public Sub setURL(ByVal url As String)
         _url = url
     End Sub
-    Private __url As String
     Public Function GetURL() As String
         Return _url
     End Function

@@ -342,12 +342,11 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' In integer mode, any key that is neither a digit nor a control key such as backspace is
-    ''' swallowed and a message is shown. Char.IsDigit returns a Boolean, and comparing it with 0
-    ''' relies on VB treating False as 0.
+    ''' swallowed and a message is shown.
     ''' </summary>
     Private Sub tbRegValue_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles tbRegValue.KeyPress
         If rbRegIntegerType.Checked = True Then
-            If Char.IsDigit(e.KeyChar) = 0 And Char.IsControl(e.KeyChar) = 0 Then
+            If Not Char.IsDigit(e.KeyChar) And Not Char.IsControl(e.KeyChar) Then
                 e.Handled = True
                 MsgBox("Integer value type is selected.")
             End If

@@ -262,12 +262,11 @@ Partial Public Class Form1
         Dim s As New XmlSerializer(GetType(ProductInfo))
 
         ' Saving the XML manifest in Setup directory of SetUpDirector solution
-        Dim tstDirect As String = Application.StartupPath
         Dim sPath As String
         ' sPath is two levels above the startup folder. From C:\Sol\Proj\bin, the manifest becomes
         ' C:\Sol\Setup.manifest and the program C:\Sol\Setup\bin\Setup.exe, run with working
         ' directory C:\Sol\Setup\bin.
-        sPath = Directory.GetParent(Directory.GetParent(tstDirect).ToString).ToString
+        sPath = Directory.GetParent(Directory.GetParent(Application.StartupPath).ToString).ToString
         ' Build test path only. Real XML file will go to [InstallPath]/Setup/Bin/setup.manifest
         fsProductInfoOutput = New FileStream(sPath & Path.DirectorySeparatorChar & "Setup.manifest", FileMode.Create)
         s.Serialize(fsProductInfoOutput, pi)
